@@ -1,15 +1,5 @@
-<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmJoint
     Inherits System.Windows.Forms.Form
-
-    'Form は dispose をオーバーライドしてコンポーネントの一覧をクリーンアップします。
-    <System.Diagnostics.DebuggerNonUserCode()> _
-    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
-        If disposing AndAlso components IsNot Nothing Then
-            components.Dispose()
-        End If
-        MyBase.Dispose(disposing)
-    End Sub
 
     'Windows フォーム デザイナーで必要です。
 

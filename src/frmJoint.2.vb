@@ -1,4 +1,4 @@
-Public Class frmJoint
+Partial Public Class frmJoint
     Public ar_textbox(7) As TextBox
     Dim ar_radiobutton(7) As RadioButton
     Dim inter_motion_data(7, 32, 9) As Integer

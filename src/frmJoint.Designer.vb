@@ -17,19 +17,4 @@ Partial Class frmJoint
     'Windows フォーム デザイナーで必要です。
     Private components As System.ComponentModel.IContainer
 
-    'メモ: 以下のプロシージャは Windows フォーム デザイナーで必要です。
-    'Windows フォーム デザイナーを使用して変更できます。  
-    'コード エディターを使って変更しないでください。
-    <System.Diagnostics.DebuggerStepThrough()> _
-    Private Sub InitializeComponent()
-        '
-        'frmJoint
-        '
-        Me.AutoScaleDimensions = New System.Drawing.SizeF(7.0!, 12.0!)
-        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(528, 443)
-        Me.Name = "frmJoint"
-        Me.Text = "クロソイド接続プログラム"
-
-    End Sub
 End Class
