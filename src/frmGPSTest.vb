@@ -556,7 +556,7 @@ Public Class frmGPSTest
                     ' subtracts 65536.
                     str_temp(i) = Mid(comp_data2, i * 4 + 1, 4)
                     If Mid(str_temp(i), 1, 1) = "F" Then
-                        comp_temper(i) = (-65536.0F + Val("&h" & str_temp(i))) / 10.0F
+                        comp_temper(i) = (-65536.0F + Convert.ToInt32(str_temp(i), 16)) / 10.0F
                     Else
                         comp_temper(i) = Val("&h" & str_temp(i)) / 10.0F
                     End If

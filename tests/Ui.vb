@@ -1,0 +1,112 @@
+Imports System.Collections.Concurrent
+Imports System.Reflection
+Imports System.Runtime.ExceptionServices
+Imports System.Threading
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' The program keeps its forms as default instances per thread, so every test runs its steps on one
+''' thread that started the main window, as the program's own UI thread does. Message boxes are
+''' closed there by a timer, and their texts kept in Messages.
+''' </summary>
+Public Module Ui
+    Public ReadOnly Messages As New List(Of String)
+    Public ReadOnly Work As String = Environment.GetEnvironmentVariable("PRISATEC_WORK")
+    Public Dialog_result As DialogResult = DialogResult.OK
+    Private ReadOnly queue As New BlockingCollection(Of Action)
+    Private ReadOnly ui_thread As Thread = StartThread()
+
+    Private Function StartThread() As Thread
+        Dim t As New Thread(Sub()
+                                Environment.CurrentDirectory = Work
+                                Dim closer As New System.Windows.Forms.Timer With {.Interval = 100}
+                                AddHandler closer.Tick, AddressOf CloseDialogs
+                                closer.Start()
+                                For Each a As Action In queue.GetConsumingEnumerable()
+                                    a()
+                                Next
+                            End Sub)
+        t.IsBackground = True
+        t.SetApartmentState(ApartmentState.STA)
+        t.Start()
+        queue.Add(Sub() My.MyProject.Forms.frmMain.Show())
+        Return t
+    End Function
+
+    Private Sub CloseDialogs(ByVal sender As Object, ByVal e As EventArgs)
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            Dim text_field As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+            If text_field IsNot Nothing Then
+                Messages.Add(CStr(text_field.GetValue(f)))
+                f.DialogResult = Dialog_result
+            End If
+        Next
+    End Sub
+
+    ''' <summary>Runs the steps on the UI thread and waits for them.</summary>
+    Public Sub Run(ByVal action As Action)
+        Dim failure As ExceptionDispatchInfo = Nothing
+        Dim done As New ManualResetEventSlim()
+        queue.Add(Sub()
+                      Try
+                          action()
+                      Catch ex As TargetInvocationException
+                          failure = ExceptionDispatchInfo.Capture(ex.InnerException)
+                      Catch ex As Exception
+                          failure = ExceptionDispatchInfo.Capture(ex)
+                      End Try
+                      done.Set()
+                  End Sub)
+        done.Wait()
+        If failure IsNot Nothing Then failure.Throw()
+    End Sub
+
+    Friend Function Forms() As My.MyProject.MyForms
+        Return My.MyProject.Forms
+    End Function
+
+    ''' <summary>Calls a form's event handler as a click on it would.</summary>
+    Public Sub Click(ByVal form As Form, ByVal handler As String, Optional ByVal e As EventArgs = Nothing)
+        Dim m As MethodInfo = form.GetType().GetMethod(handler, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance)
+        m.Invoke(form, New Object() {form, If(e, EventArgs.Empty)})
+    End Sub
+
+    ''' <summary>On the UI thread: keeps the messages flowing until the condition holds.</summary>
+    Public Function WaitFor(ByVal condition As Func(Of Boolean), Optional ByVal seconds As Integer = 20) As Boolean
+        Dim sw As Stopwatch = Stopwatch.StartNew()
+        Do Until condition()
+            If sw.Elapsed.TotalSeconds > seconds Then Return False
+            Application.DoEvents()
+            Thread.Sleep(20)
+        Loop
+        Return True
+    End Function
+
+    ''' <summary>Writes the controller stand-in's readings: the defaults, with the given changes.</summary>
+    Public Sub Readings(ParamArray changes() As String)
+        Dim table As New Dictionary(Of String, String) From {
+            {"battery", "200"}, {"psd_right", "60"}, {"psd_left", "30"}, {"sonar", "2940"}, {"thermistor", "256"},
+            {"accel_x", "512"}, {"accel_y", "500"}, {"accel_z", "700"}, {"touch", "3"}, {"direction", "5"}, {"raw", "100"}}
+        For Each change As String In changes
+            table(change.Split(","c)(0)) = change.Split(","c)(1)
+        Next
+        File.WriteAllLines(Path.Combine(Work, "readings.txt"), table.Select(Function(kv) kv.Key & "," & kv.Value))
+    End Sub
+
+    ''' <summary>The commands the controller stand-in logged while the steps ran.</summary>
+    Public Function Sent(ByVal action As Action) As List(Of String)
+        Dim log As String = Path.Combine(Work, "controller.log")
+        Dim before As Integer = If(File.Exists(log), File.ReadAllLines(log).Length, 0)
+        Run(action)
+        Thread.Sleep(300)
+        Return If(File.Exists(log), File.ReadAllLines(log).Skip(before).ToList(), New List(Of String))
+    End Function
+
+    ''' <summary>Connects ChA once, as the main window's button does.</summary>
+    Public Sub Connect()
+        Run(Sub()
+                If Not Forms.frmMain.SerialPort1.IsOpen Then Click(Forms.frmMain, "btnComSwitch_Click")
+            End Sub)
+    End Sub
+End Module
