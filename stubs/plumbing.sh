@@ -30,7 +30,7 @@ plumbing_default_files() {
         '$GPGGA,062538.000,3541.5680,N,13935.7650,E,1,08,1.0,10.0,M,34.1,M,,*48' \
         '$GPGGA,062539.000,3541.5690,N,13935.7660,E,1,08,1.0,10.0,M,34.1,M,,*48' > "$WORK/gps.txt"
     if [ ! -f "$WORK/frames/h11c_left.bmp" ]; then
-        # Two 320x240 frames: a red square on grey, 20 pixels further left in the right frame.
+        # Two 320x240 frames: a red square on grey, 40 pixels further left in the right frame.
         python3 - "$WORK/frames" <<'PY'
 import struct, sys
 def bmp(path, square_x):
@@ -47,7 +47,7 @@ def bmp(path, square_x):
     info = struct.pack("<IiiHHIIiiII", 40, w, h, 1, 24, 0, len(data), 2835, 2835, 0, 0)
     open(path, "wb").write(head + info + data)
 bmp(sys.argv[1] + "/h11c_left.bmp", 160)
-bmp(sys.argv[1] + "/h11c_right.bmp", 140)
+bmp(sys.argv[1] + "/h11c_right.bmp", 120)
 open(sys.argv[1] + "/report.txt", "w").write("対象の位置情報　　x_y_z,1000.0,200.0,0.0\n")
 PY
     fi

@@ -36,9 +36,10 @@ Public Module Ui
 
     Private Sub CloseDialogs(ByVal sender As Object, ByVal e As EventArgs)
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-            Dim text_field As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
-            If text_field IsNot Nothing Then
-                Messages.Add(CStr(text_field.GetValue(f)))
+            ' Message boxes and file dialogs are the toolkit's own forms; the program's are not.
+            If f.GetType().Namespace = "System.Windows.Forms" AndAlso f.Visible Then
+                Dim text_field As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+                If text_field IsNot Nothing Then Messages.Add(CStr(text_field.GetValue(f)))
                 f.DialogResult = Dialog_result
             End If
         Next
@@ -109,4 +110,29 @@ Public Module Ui
                 If Not Forms.frmMain.SerialPort1.IsOpen Then Click(Forms.frmMain, "btnComSwitch_Click")
             End Sub)
     End Sub
+
+    ''' <summary>On the UI thread: runs the action once, after the given time, while the steps go on.</summary>
+    Public Sub After(ByVal milliseconds As Integer, ByVal action As Action)
+        Dim t As New System.Windows.Forms.Timer With {.Interval = milliseconds}
+        AddHandler t.Tick, Sub()
+                               t.Stop()
+                               action()
+                           End Sub
+        t.Start()
+    End Sub
+
+    ''' <summary>The newest file in the working folder whose name ends so.</summary>
+    Public Function Newest(ByVal ending As String) As String
+        Return New DirectoryInfo(Work).GetFiles("*" & ending).OrderBy(Function(f) f.LastWriteTimeUtc).Last().FullName
+    End Function
+
+    ''' <summary>A pty linked as NAME in the working folder with a stand-in of stubs/ on its other end.</summary>
+    Public Function StartPort(ByVal name As String, ByVal stand_in_args As String) As Process
+        Dim p As Process = Process.Start("socat", "pty,raw,echo=0,link=" & Path.Combine(Work, name) & " ""EXEC:mono " & Environment.GetEnvironmentVariable("PRISATEC_STUBS") & " " & stand_in_args & """")
+        Dim sw As Stopwatch = Stopwatch.StartNew()
+        Do Until File.Exists(Path.Combine(Work, name)) OrElse sw.ElapsedMilliseconds > 5000
+            Thread.Sleep(50)
+        Loop
+        Return p
+    End Function
 End Module

@@ -7,5 +7,5 @@ dotnet build "$TOP/src/prisatec.vbproj" -v q -nologo -clp:ErrorsOnly && dotnet b
 . "$TOP/stubs/plumbing.sh"
 trap 'plumbing_stop; rm -rf "$WORK"' EXIT
 plumbing_start
-export PRISATEC_WORK=$WORK
+export PRISATEC_WORK=$WORK PRISATEC_STUBS=$TOP/stubs/bin/Debug/net48/stubs.exe
 dotnet test "$TOP/tests/prisatec.Tests.vbproj" "$@"
