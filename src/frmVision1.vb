@@ -441,7 +441,7 @@ Public Class frmVision1
     ''' Names are swapped on every state change, so checking and then unchecking restores the
     ''' original names.
     ''' </summary>
-    Private Sub chkSwapImage_CheckStateChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkSwapImage.CheckStateChanged
+    Private Sub chkSwapImage_CheckStateChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkSwapImage.CheckedChanged
         Dim fname_buf As String
         fname_buf = img_fname_left
         img_fname_left = img_fname_right

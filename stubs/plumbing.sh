@@ -71,6 +71,8 @@ plumbing_start() {
     gcc -shared -fPIC -o "$WORK/ioctl_shim.so" "$TOP/stubs/ioctl_shim.c" -ldl
     export LD_PRELOAD="$WORK/ioctl_shim.so"
     export XDG_CONFIG_HOME="$TOP/stubs"
+    # The file dialogs open on the desktop folder: here, the working folder.
+    export XDG_DESKTOP_DIR="$WORK"
     if [ -z "${DISPLAY:-}" ]; then
         Xvfb :97 -screen 0 1280x1024x24 >/dev/null 2>&1 &
         PLUMBING_PIDS+=($!)

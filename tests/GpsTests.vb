@@ -114,7 +114,7 @@ Public Class GpsTests
     Public Sub Path_file_is_picked_in_the_dialog()
         Run(Sub()
                 Dim g As frmGPSTest = Forms.frmGPSTest
-                g.OpenFileDialog1.FileName = Path.Combine(Work, "gps.txt")
+                Dialog_input = Path.Combine(Work, "gps.txt")
                 Click(g, "Button6_Click")
                 Assert.Equal(Path.Combine(Work, "gps.txt"), g.txtPathFilename.Text)
             End Sub)

@@ -13,7 +13,8 @@ Imports System.Threading
 Public Module Ui
     Public ReadOnly Messages As New List(Of String)
     Public ReadOnly Work As String = Environment.GetEnvironmentVariable("PRISATEC_WORK")
-    Public Dialog_result As DialogResult = DialogResult.OK
+    Public Dialog_input As String
+    Private typing As Process
     Private ReadOnly queue As New BlockingCollection(Of Action)
     Private ReadOnly ui_thread As Thread = StartThread()
 
@@ -39,11 +40,27 @@ Public Module Ui
             ' Message boxes and file dialogs are the toolkit's own forms; the program's are not.
             If f.GetType().Namespace = "System.Windows.Forms" AndAlso f.Visible Then
                 Dim text_field As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
-                If text_field IsNot Nothing Then Messages.Add(CStr(text_field.GetValue(f)))
-                f.DialogResult = Dialog_result
+                If text_field IsNot Nothing Then
+                    Messages.Add(CStr(text_field.GetValue(f)))
+                    f.DialogResult = DialogResult.OK
+                ElseIf Dialog_input IsNot Nothing Then
+                    ' A file dialog: the name is typed into it, then its Open or Save button pressed.
+                    typing = Process.Start("xdotool", "type --delay 20 '" & Dialog_input & "'")
+                    Dialog_input = Nothing
+                ElseIf typing IsNot Nothing AndAlso typing.HasExited Then
+                    typing = Nothing
+                    For Each b As Button In AllControls(f).OfType(Of Button)()
+                        ' Pressed after this tick, so a box the dialog opens gets closed too.
+                        If b.Text = "Open" OrElse b.Text = "Save" Then f.BeginInvoke(New Action(AddressOf b.PerformClick))
+                    Next
+                End If
             End If
         Next
     End Sub
+
+    Private Function AllControls(ByVal parent As Control) As IEnumerable(Of Control)
+        Return parent.Controls.Cast(Of Control).SelectMany(Function(c) {c}.Concat(AllControls(c)))
+    End Function
 
     ''' <summary>Runs the steps on the UI thread and waits for them.</summary>
     Public Sub Run(ByVal action As Action)
