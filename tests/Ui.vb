@@ -143,13 +143,27 @@ Public Module Ui
         Return New DirectoryInfo(Work).GetFiles("*" & ending).OrderBy(Function(f) f.LastWriteTimeUtc).Last().FullName
     End Function
 
-    ''' <summary>A pty linked as NAME in the working folder with a stand-in of stubs/ on its other end.</summary>
-    Public Function StartPort(ByVal name As String, ByVal stand_in_args As String) As Process
-        Dim p As Process = Process.Start("socat", "pty,raw,echo=0,link=" & Path.Combine(Work, name) & " ""EXEC:mono " & Environment.GetEnvironmentVariable("PRISATEC_STUBS") & " " & stand_in_args & """")
-        Dim sw As Stopwatch = Stopwatch.StartNew()
-        Do Until File.Exists(Path.Combine(Work, name)) OrElse sw.ElapsedMilliseconds > 5000
-            Thread.Sleep(50)
-        Loop
-        Return p
-    End Function
 End Module
+
+''' <summary>A pty linked as NAME in the working folder with a stand-in of stubs/ on its other end, held
+''' open by the test so that it stays when the program closes the port.</summary>
+Public Class PortStandIn
+    Implements IDisposable
+    Private ReadOnly socat As Process
+    Private ReadOnly holder As FileStream
+
+    Public Sub New(ByVal name As String, ByVal stand_in_args As String)
+        Dim link As String = Path.Combine(Work, name)
+        socat = Process.Start("socat", "pty,raw,echo=0,link=" & link & " ""EXEC:mono " & Environment.GetEnvironmentVariable("PRISATEC_STUBS") & " " & stand_in_args & """")
+        Dim sw As Stopwatch = Stopwatch.StartNew()
+        Do Until File.Exists(link) OrElse sw.ElapsedMilliseconds > 5000
+            Threading.Thread.Sleep(20)
+        Loop
+        holder = New FileStream(link, FileMode.Open, FileAccess.Read)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        holder.Dispose()
+        If Not socat.HasExited Then socat.Kill()
+    End Sub
+End Class
