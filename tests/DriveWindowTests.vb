@@ -2,9 +2,7 @@
 Public Class DriveWindowTests
 
     Public Sub New()
-        Readings()
-        Connect()
-        Run(Sub() Forms.frmJoint.Visible = True)
+        Reset()
     End Sub
 
     Private Shared Function Key(ByVal k As Keys) As List(Of String)

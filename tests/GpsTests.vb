@@ -3,12 +3,8 @@ Public Class GpsTests
     Private Const last_gga As String = "$GPGGA,062539.000,3541.5690,N,13935.7660,E,1,08,1.0,10.0,M,34.1,M,,*48"
 
     Public Sub New()
-        Readings()
-        Connect()
-        Run(Sub()
-                Forms.frmJoint.Visible = True
-                Forms.frmGPSTest.Visible = True
-            End Sub)
+        Reset()
+        Run(Sub() Forms.frmGPSTest.Visible = True)
     End Sub
 
     Private Shared Sub StartReading(ByVal compass As Boolean)

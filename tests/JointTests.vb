@@ -4,8 +4,7 @@ Imports System.Drawing
 Public Class JointTests
 
     Public Sub New()
-        Readings()
-        Connect()
+        Reset()
         Run(Sub()
                 Dim f As frmJoint = Forms.frmJoint
                 f.Visible = True

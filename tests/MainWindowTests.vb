@@ -5,21 +5,19 @@ Public Class MainWindowTests
         Run(Sub()
                 Assert.True(Forms.frmMain.Visible)
                 Assert.Equal(100.0, Values.turn_count_L1)
-                Assert.Equal(1755, Values.joint_data_last(0))
+                Assert.Equal(1.0, Values.turn_diameter_L2)
             End Sub)
     End Sub
 
     <Fact>
     Public Sub Connect_shows_battery_voltage()
-        Readings()
-        Connect()
+        Reset()
         Run(Sub() Assert.Equal("7.8", Forms.frmMain.Label_batt.Text))
     End Sub
 
     <Fact>
     Public Sub Temperature_comes_through_sensor_table()
-        Readings("thermistor,256")
-        Connect()
+        Reset()
         Run(Sub()
                 Click(Forms.frmMain, "Button3_Click")
                 Assert.Equal("25.0", Forms.frmMain.txtTmpature.Text)
@@ -55,7 +53,7 @@ Public Class MainWindowJobTests
 
     <Fact>
     Public Sub Opens_the_move_and_vision_windows()
-        Connect()
+        Reset()
         Run(Sub()
                 Click(Forms.frmMain, "btnJoint_Click")
                 Assert.True(Forms.frmJoint.Visible)
@@ -66,8 +64,7 @@ Public Class MainWindowJobTests
 
     <Fact>
     Public Sub Testing_drives_to_the_point()
-        Readings()
-        Connect()
+        Reset()
         Dim lines As List(Of String) = Sent(Sub()
                                                 Forms.frmMain.TextBox1.Text = "2,-2"
                                                 Click(Forms.frmMain, "btnTesting_Click")

@@ -119,8 +119,7 @@ Public Class RuleTests
 
     <Fact>
     Public Sub Single_bytes_and_integers_are_read_after_a_command()
-        Readings("raw,100", "sonar,2940")
-        Connect()
+        Reset()
         Run(Sub()
                 Dim c, i As Integer
                 SIO.write_command("g"c)
@@ -133,12 +132,10 @@ Public Class RuleTests
 
     <Fact>
     Public Sub Avoid_stays_when_everything_is_near_and_turns_to_the_open_side()
-        Connect()
-        Readings("sonar,2940")
+        Reset()
         Run(Sub()
                 Dim dx, dy, dq As Double
                 Dim ret_flg As Integer
-                Forms.frmJoint.Visible = True
                 RoboIO_Move.avoid(dx, dy, dq, ret_flg)
                 Assert.Equal(-1, ret_flg)
             End Sub)

@@ -112,19 +112,42 @@ Public Module Ui
         File.WriteAllLines(Path.Combine(Work, "readings.txt"), table.Select(Function(kv) kv.Key & "," & kv.Value))
     End Sub
 
-    ''' <summary>The commands the controller stand-in logged while the steps ran.</summary>
-    Public Function Sent(ByVal action As Action) As List(Of String)
+    ''' <summary>The controller stand-in's log, once it has stopped growing.</summary>
+    Private Function LogLines() As String()
         Dim log As String = Path.Combine(Work, "controller.log")
-        Dim before As Integer = If(File.Exists(log), File.ReadAllLines(log).Length, 0)
-        Run(action)
-        Thread.Sleep(300)
-        Return If(File.Exists(log), File.ReadAllLines(log).Skip(before).ToList(), New List(Of String))
+        Dim last As Long = -1
+        Do
+            Thread.Sleep(150)
+            Dim size As Long = If(File.Exists(log), New FileInfo(log).Length, 0)
+            If size = last Then Exit Do
+            last = size
+        Loop
+        Return If(File.Exists(log), File.ReadAllLines(log), New String() {})
     End Function
 
-    ''' <summary>Connects ChA once, as the main window's button does.</summary>
-    Public Sub Connect()
+    ''' <summary>The commands the controller stand-in logged while the steps ran.</summary>
+    Public Function Sent(ByVal action As Action) As List(Of String)
+        Dim before As Integer = LogLines().Length
+        Run(action)
+        Return LogLines().Skip(before).ToList()
+    End Function
+
+    ''' <summary>Default readings, ChA connected (once, as the main window's button does), the move
+    ''' window open and the servos back at the neutral positions of prisatec.ini.</summary>
+    Public Sub Reset()
+        Readings()
         Run(Sub()
                 If Not Forms.frmMain.SerialPort1.IsOpen Then Click(Forms.frmMain, "btnComSwitch_Click")
+                Dim neutral() As Integer = {1755, 1870, 1555, 1720, 1720, 1720, 1720, 1720}
+                For i As Integer = 0 To 7
+                    Values.joint_data_org(i) = neutral(i)
+                    Values.joint_data_new(i) = neutral(i)
+                    Values.joint_data_last(i) = neutral(i)
+                Next
+                Forms.frmJoint.Visible = True
+                Forms.frmJoint.chkTrimRun.Checked = False
+                Forms.frmJoint.steering_newtral = neutral(0)
+                Forms.frmJoint.txtSteeringNewtral.Text = CStr(neutral(0))
             End Sub)
     End Sub
 

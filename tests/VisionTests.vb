@@ -25,10 +25,13 @@ Public Class VisionTests
 
     ''' <summary>A real click on the picture, through the X server, as the user's mouse gives it.</summary>
     Private Shared Sub ClickOn(ByVal box As PictureBox, ByVal x As Integer, ByVal y As Integer, ByVal done As Func(Of Boolean))
+        Dim window As Form = box.FindForm()
+        window.TopMost = True
         Application.DoEvents()
         Dim p As Point = box.PointToScreen(New Point(x, y))
         Process.Start("xdotool", "mousemove " & p.X & " " & p.Y & " click 1")
         Assert.True(WaitFor(done, 10))
+        window.TopMost = False
     End Sub
 
     <Fact>
@@ -133,15 +136,11 @@ Public Class VisionTests
 
     <Fact>
     Public Sub Run_goes_to_the_nearest_object()
-        Readings()
-        Connect()
+        Reset()
         Dim report As String = Path.Combine(Work, "C:\Msdevstd\work\report.txt")
         File.Delete(report)
         Messages.Clear()
-        Run(Sub()
-                Forms.frmJoint.Visible = True
-                Click(Forms.frmVision1, "btnRun_Click")
-            End Sub)
+        Run(Sub() Click(Forms.frmVision1, "btnRun_Click"))
         Assert.Contains("エラー！レポートファイルがありません。先に認識処理を行ってください。", Messages)
         File.WriteAllLines(report, {position_line & ",2000.0,500.0,0.0", position_line & ",1000.0,200.0,0.0"})
         Dim lines As List(Of String) = Sent(Sub() Click(Forms.frmVision1, "btnRun_Click"))
