@@ -27,7 +27,12 @@ Public Class VisionTests
     Private Shared Sub ClickOn(ByVal box As PictureBox, ByVal x As Integer, ByVal y As Integer, ByVal done As Func(Of Boolean))
         Dim window As Form = box.FindForm()
         window.TopMost = True
-        Application.DoEvents()
+        ' The window is given time to be mapped and drawn on top before the click.
+        Dim settle As Stopwatch = Stopwatch.StartNew()
+        Do While settle.ElapsedMilliseconds < 700
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        Loop
         Dim p As Point = box.PointToScreen(New Point(x, y))
         Process.Start("xdotool", "mousemove " & p.X & " " & p.Y & " click 1")
         Assert.True(WaitFor(done, 10))
