@@ -31,6 +31,7 @@ plumbing_default_files() {
         '$GPGGA,062539.000,3541.5690,N,13935.7660,E,1,08,1.0,10.0,M,34.1,M,,*48' > "$WORK/gps.txt"
     if [ ! -f "$WORK/frames/h11c_left.bmp" ]; then
         # Two 320x240 frames: a red square on grey, 40 pixels further left in the right frame.
+        # 32-bit: Mono's libgdiplus loads a 24-bit BMP with no alpha, so a picture box shows nothing.
         python3 - "$WORK/frames" <<'PY'
 import struct, sys
 def bmp(path, square_x):
@@ -40,11 +41,11 @@ def bmp(path, square_x):
         row = bytearray()
         for x in range(w):
             red = square_x <= x < square_x + 40 and 100 <= y < 140
-            row += bytes((0, 0, 220)) if red else bytes((128, 128, 128))
+            row += bytes((0, 0, 220, 255)) if red else bytes((128, 128, 128, 255))
         rows.append(bytes(row))
     data = b"".join(rows)
     head = b"BM" + struct.pack("<IHHI", 54 + len(data), 0, 0, 54)
-    info = struct.pack("<IiiHHIIiiII", 40, w, h, 1, 24, 0, len(data), 2835, 2835, 0, 0)
+    info = struct.pack("<IiiHHIIiiII", 40, w, h, 1, 32, 0, len(data), 2835, 2835, 0, 0)
     open(path, "wb").write(head + info + data)
 bmp(sys.argv[1] + "/h11c_left.bmp", 160)
 bmp(sys.argv[1] + "/h11c_right.bmp", 120)

@@ -19,8 +19,10 @@ Public Class VisionTests
             End Sub)
     End Sub
 
+    ''' <summary>The shown pixel is the square's red, and opaque, so that the box shows it.</summary>
     Private Shared Function IsRed(ByVal box As PictureBox, ByVal x As Integer, ByVal y As Integer) As Boolean
-        Return CType(box.Image, Bitmap).GetPixel(x, y).R = 220
+        Dim c As Color = CType(box.Image, Bitmap).GetPixel(x, y)
+        Return c.R = 220 AndAlso c.A = 255
     End Function
 
     ''' <summary>A real click on the picture, through the X server, as the user's mouse gives it.</summary>
