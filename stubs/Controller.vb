@@ -25,8 +25,8 @@ Module Controller
                 Case "M"c : Send(Reading(r, "battery"))
                 Case "0"c : running = 0
                 Case "1"c
-                    Dim touch_abort As Integer = ReadByteFromPort()
-                    target = ReadByteFromPort()
+                    Dim touch_abort As Integer = port_in.ReadByte()
+                    target = port_in.ReadByte()
                     Dim steering As Integer = ReadInt()
                     Dim power As Integer = ReadInt()
                     running = 1 : count = 0
@@ -45,7 +45,7 @@ Module Controller
                 Case "J"c : Send(Asc("0") + Reading(r, "touch"))
                 Case "f"c : Send(Asc("0") + Reading(r, "direction"))
                 Case "g"c : Send(Reading(r, "raw"))
-                Case "K"c : line &= "," & Chr(ReadByteFromPort())
+                Case "K"c : line &= "," & Chr(port_in.ReadByte())
                 Case "B"c
                     For i As Integer = 0 To 7
                         line &= "," & ReadInt()
@@ -58,10 +58,6 @@ Module Controller
     Private Function Reading(ByVal r As Dictionary(Of String, Double), ByVal name As String) As Integer
         If r.ContainsKey(name) Then Return CInt(r(name))
         Return 0
-    End Function
-
-    Private Function ReadByteFromPort() As Integer
-        Return port_in.ReadByte()
     End Function
 
     Private Function ReadInt() As Integer
