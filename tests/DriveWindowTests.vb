@@ -3,6 +3,7 @@ Public Class DriveWindowTests
 
     Public Sub New()
         Reset()
+        Run(Sub() Forms.frmRemocon.Visible = True)
     End Sub
 
     Private Shared Function Key(ByVal k As Keys) As List(Of String)
@@ -17,10 +18,6 @@ Public Class DriveWindowTests
 
     <Fact>
     Public Sub Arrow_keys_drive_and_Enter_stops()
-        Run(Sub()
-                Forms.frmRemocon.Visible = True
-                Forms.frmJoint.chkTrimRun.Checked = False
-            End Sub)
         Assert.StartsWith("B,1755,1870,", Key(Keys.Enter).Single())
         Assert.Equal("停止", Shown())
         Assert.StartsWith("B,1755,1845,", Key(Keys.Up).Single())
@@ -42,10 +39,6 @@ Public Class DriveWindowTests
 
     <Fact>
     Public Sub Steering_stops_at_its_limits_and_trim_moves_the_neutral()
-        Run(Sub()
-                Forms.frmRemocon.Visible = True
-                Forms.frmJoint.chkTrimRun.Checked = False
-            End Sub)
         Key(Keys.Enter)
         For i As Integer = 1 To 5
             Key(Keys.Left)
