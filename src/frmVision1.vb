@@ -11,10 +11,10 @@ Public Class frmVision1
     '*  視覚操作盤   
     '*****************************
     Private Sub frmVision1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        img_fname_right = "C:\Msdevstd\work\h11c_right.bmp"
-        img_fname_left = "C:\Msdevstd\work\h11c_left.bmp"
-        img_fname_right_bin = "C:\Msdevstd\work\h11c_right_bin.bmp"
-        img_fname_left_bin = "C:\Msdevstd\work\h11c_left_bin.bmp"
+        img_fname_right = "C:\Msdevstd\work\h11c_left.bmp"
+        img_fname_left = "C:\Msdevstd\work\h11c_right.bmp"
+        img_fname_right_bin = "C:\Msdevstd\work\h11c_left_bin.bmp"
+        img_fname_left_bin = "C:\Msdevstd\work\h11c_right_bin.bmp"
         req_fname = "C:\Msdevstd\work\req_file.dat"
         report_fname = "C:\Msdevstd\work\report.txt"
         color_fname = "C:\Msdevstd\work\h11c_color.dat"

@@ -30,7 +30,8 @@ plumbing_default_files() {
         '$GPGGA,062538.000,3541.5680,N,13935.7650,E,1,08,1.0,10.0,M,34.1,M,,*48' \
         '$GPGGA,062539.000,3541.5690,N,13935.7660,E,1,08,1.0,10.0,M,34.1,M,,*48' > "$WORK/gps.txt"
     if [ ! -f "$WORK/frames/h11c_left.bmp" ]; then
-        # Two 320x240 frames: a red square on grey, 40 pixels further left in the right frame.
+        # Two 320x240 frames: a red square on grey, 40 pixels further left in the right camera's.
+        # The vision window shows h11c_right.bmp on its left, so that file holds the left camera's.
         # 32-bit: Mono's libgdiplus loads a 24-bit BMP with no alpha, so a picture box shows nothing.
         python3 - "$WORK/frames" <<'PY'
 import struct, sys
@@ -47,8 +48,8 @@ def bmp(path, square_x):
     head = b"BM" + struct.pack("<IHHI", 54 + len(data), 0, 0, 54)
     info = struct.pack("<IiiHHIIiiII", 40, w, h, 1, 32, 0, len(data), 2835, 2835, 0, 0)
     open(path, "wb").write(head + info + data)
-bmp(sys.argv[1] + "/h11c_left.bmp", 160)
-bmp(sys.argv[1] + "/h11c_right.bmp", 120)
+bmp(sys.argv[1] + "/h11c_left.bmp", 120)
+bmp(sys.argv[1] + "/h11c_right.bmp", 160)
 open(sys.argv[1] + "/report.txt", "w").write("対象の位置情報　　x_y_z,1000.0,200.0,0.0\n")
 PY
     fi

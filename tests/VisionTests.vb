@@ -1,7 +1,8 @@
 Imports System.Drawing
 
 ''' <summary>The vision window against the capture stand-in, on the frames the plumbing makes: a red
-''' square on grey at x 160-199 in the left frame and 120-159 in the right, rows 100-139.</summary>
+''' square on grey, rows 100-139, at x 160-199 in the left camera's frame (h11c_right.bmp, which the
+''' window shows on its left) and 120-159 in the right camera's (h11c_left.bmp).</summary>
 Public Class VisionTests
     Private Const position_line As String = "対象の位置情報　　x_y_z"
 
