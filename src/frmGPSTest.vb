@@ -685,10 +685,10 @@ Public Class frmGPSTest
 
             ' Rebuilt as ddmm.mmmm and dddmm.mmmm. N 35° 5.5' gives "3505.5000" and E 139° 46.2'
             ' gives "13946.2000".
-            N_degi = Format(position.N_deg, "0").PadRight(2, "0")
+            N_degi = Format(position.N_deg, "0").PadLeft(2, "0")
             N_degi = N_degi & Format(position.N_min, "0.0000").PadLeft(7, "0")
 
-            E_degi = Format(position.E_deg, "0").PadRight(3, "0")
+            E_degi = Format(position.E_deg, "0").PadLeft(3, "0")
             E_degi = E_degi & Format(position.E_min, "0.0000").PadLeft(7, "0")
 
             ' Only latitude and longitude come from the shifted point. The time and the remaining

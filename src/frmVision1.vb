@@ -511,7 +511,7 @@ Public Class frmVision1
                     PrintLine(1, Format(result(k), ""))
                 Next k
                 If match_pos <> -1 Then
-                    Values.ROI_X_R = Values.ROI_X - match_pos + Val(txtDirectionOffset_X.Text)
+                    Values.ROI_X_R = max_matchloop - match_pos + Val(txtDirectionOffset_X.Text)
                     ChangeROI_R(0)
                     get_coordinate(lcg_x, lcg_y, lcg_z)
                     If (lcg_x > img_dist_min) And (lcg_x < img_dist_max) Then
@@ -559,7 +559,7 @@ Public Class frmVision1
 
             Next k
             If match_pos <> -1 Then
-                Values.ROI_X_R = Values.ROI_X - match_pos + Val(txtDirectionOffset_X.Text)
+                Values.ROI_X_R = max_matchloop - match_pos + Val(txtDirectionOffset_X.Text)
                 ChangeROI_R(0)
                 get_coordinate(lcg_x, lcg_y, lcg_z)
                 If (lcg_x > img_dist_min) And (lcg_x < img_dist_max) Then

@@ -183,14 +183,14 @@ Public Class utils1
         ' giving "3530.0000".
         ns_array = W_Ndeg.Split(".")
         st_insert_ns_deg = ns_array(0)
-        st_insert_ns_min = Format(Val("0." & ns_array(1)) * 60.0, "0.0000")
+        st_insert_ns_min = Format(Val("0." & ns_array(1)) * 60.0, "00.0000")
         st_insert_ns_min.PadRight(7, "0")
         N_Ndeg = st_insert_ns_deg & st_insert_ns_min
 
 
         ew_array = W_Edeg.Split(".")
         st_insert_ew_deg = ew_array(0)
-        st_insert_ew_min = Format(Val("0." & ew_array(1)) * 60.0, "0.0000")
+        st_insert_ew_min = Format(Val("0." & ew_array(1)) * 60.0, "00.0000")
         st_insert_ew_min.PadRight(7, "0")
         N_Edeg = st_insert_ew_deg & st_insert_ew_min
 

@@ -90,7 +90,8 @@ Public Class GpsTests
         File.WriteAllLines(Path.Combine(Work, ".\path_org.txt"), {
             "$GPGGA,000000,3541.5680,N,13935.7650,E,1,08,1.0,10.0,M,34.1,M,,*48",
             "$GPRMC,000000,A,3541.5680,N,13935.7650,E,0.12,324.23,181110,,*1C",
-            "$GPGGA,000001,3542.0000,N,13936.0000,E,1,08,1.0,10.0,M,34.1,M,,*48"})
+            "$GPGGA,000001,3542.0000,N,13936.0000,E,1,08,1.0,10.0,M,34.1,M,,*48",
+            "$GPGGA,000002,0541.5700,N,00835.1234,E,1,08,1.0,10.0,M,34.1,M,,*48"})
         Messages.Clear()
         Run(Sub()
                 Dim g As frmGPSTest = Forms.frmGPSTest
@@ -102,7 +103,8 @@ Public Class GpsTests
             End Sub)
         Assert.Contains("処理終了。（.\path_org.txt→.\path.txt）", Messages)
         Assert.Equal({"$GPGGA,230436,3541.5698,N,13935.7650,E,1,10,1.0,0.0,M,34.1,M,,*48",
-                      "$GPGGA,230436,3542.0018,N,13936.0000,E,1,10,1.0,0.0,M,34.1,M,,*48"},
+                      "$GPGGA,230436,3542.0018,N,13936.0000,E,1,10,1.0,0.0,M,34.1,M,,*48",
+                      "$GPGGA,230436,0541.5718,N,00835.1234,E,1,10,1.0,0.0,M,34.1,M,,*48"},
                      File.ReadAllLines(Path.Combine(Work, ".\path.txt")))
     End Sub
 

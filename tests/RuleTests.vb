@@ -53,6 +53,9 @@ Public Class RuleTests
         Dim n, e As String
         utils1.WGS2NMEA("35.5", "139.25", n, e)
         Assert.Equal({"3530.0000", "13915.0000"}, {n, e})
+        ' Minutes below 10 keep their leading zero.
+        utils1.WGS2NMEA("35.0116", "135.7681", n, e)
+        Assert.Equal({"3500.6960", "13546.0860"}, {n, e})
     End Sub
 
     <Fact>

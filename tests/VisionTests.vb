@@ -126,6 +126,21 @@ Public Class VisionTests
                 Assert.Contains("＜＜ステレオマッチング結果＞＞", v.txtMessages.Text)
                 Assert.Contains("X = 1251.5, Y =-57.3, Z =33.9", v.txtMessages.Text)
                 Assert.Equal(150, CInt(Values.ROI_X_R))
+                ' Past x 256 the candidates start at 256: a square at x 270 on the left and 228 on the
+                ' right is matched as well, and the right ROI sits on it.
+                For Each box As PictureBox In {v.picLeftCam, v.picRightCam}
+                    Dim frame As New Bitmap(320, 240)
+                    Using g As Graphics = Graphics.FromImage(frame)
+                        g.Clear(Color.FromArgb(128, 128, 128))
+                        g.FillRectangle(New SolidBrush(Color.FromArgb(220, 0, 0)), If(box Is v.picLeftCam, 270, 228), 100, 40, 40)
+                    End Using
+                    box.Image = frame
+                Next
+                Values.ROI_X = 262
+                v.txtMessages.Clear()
+                Click(v, "btnAreaMatch_Click")
+                Assert.Contains("X = 1180.0, Y =-338.0, Z =32.0", v.txtMessages.Text)
+                Assert.Equal(220, CInt(Values.ROI_X_R))
             End Sub)
     End Sub
 
