@@ -343,9 +343,11 @@ Public Class frmGPSTest
             End If
         Loop While frmJoint.flg_running = 1
 
-        ' Read once more so callers see the final status and dist_count1, which the partial-turn
-        ' calculation uses.
+        ' Read once more so callers see the final dist_count1, which the partial-turn calculation
+        ' uses, and the final status, unless the timer stopped the run with 8 (PSD) or 9 (sonic).
+        Dim timer_status As Integer = frmJoint.flg_running
         Call SIO.read_wheel(frmJoint.flg_running, frmJoint.dist_count1)
+        If timer_status = 8 Or timer_status = 9 Then frmJoint.flg_running = timer_status
         lblSpeed.Text = "0.0"
 
     End Sub
@@ -556,7 +558,7 @@ Public Class frmGPSTest
                     ' subtracts 65536.
                     str_temp(i) = Mid(comp_data2, i * 4 + 1, 4)
                     If Mid(str_temp(i), 1, 1) = "F" Then
-                        comp_temper(i) = (-65536.0F + Convert.ToInt32(str_temp(i), 16)) / 10.0F
+                        comp_temper(i) = (-65536.0 + Convert.ToInt32(str_temp(i), 16)) / 10.0F
                     Else
                         comp_temper(i) = Val("&h" & str_temp(i)) / 10.0F
                     End If

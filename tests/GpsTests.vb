@@ -23,7 +23,7 @@ Public Class GpsTests
 
     <Fact>
     Public Sub Continuous_reading_logs_the_lines_and_the_compass()
-        File.WriteAllLines(Path.Combine(Work, "angles.txt"), {"heading,90.0", "pitch,-5.0", "roll,2.5"})
+        File.WriteAllLines(Path.Combine(Work, "angles.txt"), {"heading,90.0", "pitch,-5.0", "roll,-12.3"})
         Run(Sub()
                 StartReading(True)
                 Click(Forms.frmGPSTest, "Button1_Click")
@@ -32,15 +32,21 @@ Public Class GpsTests
             End Sub)
         Dim log As String() = File.ReadAllLines(Newest("_path.txt"))
         Assert.Contains(last_gga, log)
-        Assert.Contains("$MG1,0384FFCE0019", log)
-        Assert.Contains("$MG2, 90,-5, 2.5", log)
+        Assert.Contains("$MG1,0384FFCEFF85", log)
+        Assert.Contains("$MG2, 90,-5,-12.3", log)
     End Sub
 
-    <Fact>
-    Public Sub Homing_passes_a_waypoint_then_drives_and_turns_toward_the_next_until_stopped()
+    ''' <summary>Also with an obstacle: a PSD limit of 200 in the move window and the right PSD at
+    ''' 133 mm (raw 100) stop the first leg with status 8, avoid2 backs off and turns (touch abort
+    ''' on), the obstacle is taken away, and homing goes on to its turn toward the waypoint.</summary>
+    <Theory>
+    <InlineData(False)>
+    <InlineData(True)>
+    Public Sub Homing_passes_a_waypoint_then_drives_and_turns_toward_the_next_until_stopped(ByVal obstacle As Boolean)
         File.WriteAllLines(Path.Combine(Work, "homing_path.txt"), {
             "$GPGGA,000000,3541.5690,N,13935.7660,E,1,08,1.0,10.0,M,34.1,M,,*48",
             "$GPGGA,000001,3541.5708,N,13935.7660,E,1,08,1.0,10.0,M,34.1,M,,*48"})
+        If obstacle Then Readings("psd_right,100")
         Dim lines As List(Of String) = Sent(Sub()
                                                 Dim g As frmGPSTest = Forms.frmGPSTest
                                                 g.txtPathFilename.Text = Path.Combine(Work, "homing_path.txt")
@@ -49,9 +55,19 @@ Public Class GpsTests
                                                 g.ComboBox1.Text = "4"
                                                 g.chkTouchStart.Checked = False
                                                 g.chkTouchAbort.Checked = False
+                                                g.txtNavilog.Clear()
+                                                Forms.frmJoint.comboDistlimit_PSD.Text = If(obstacle, "200", "0")
                                                 StartReading(False)
-                                                After(7000, Sub() Click(g, "Button5_Click"))
+                                                ' The obstacle goes once the leg stopped on it; the run stops at the turn.
+                                                Dim watch As New System.Windows.Forms.Timer With {.Interval = 100}
+                                                Dim gone As Boolean = False
+                                                AddHandler watch.Tick, Sub()
+                                                                           If Not gone AndAlso g.txtNavilog.Text.Contains("ステータス： 8") Then Readings() : gone = True
+                                                                           If g.txtNavilog.Text.Contains("旋回中") Then watch.Stop() : Click(g, "Button5_Click")
+                                                                       End Sub
+                                                watch.Start()
                                                 Click(g, "Button2_Click")
+                                                Forms.frmJoint.comboDistlimit_PSD.Text = "0"
                                                 Assert.True(WaitFor(Function() Not g.bakGPS_read.IsBusy, 10))
                                             End Sub)
         Dim navilog As String = Nothing
@@ -62,6 +78,9 @@ Public Class GpsTests
         Assert.Contains("ホーミングはアボートされました。", navilog)
         Assert.Contains("1,0,5,1755,1770", lines)
         Assert.Contains("1,0,25,2380,1770", lines)
+        Assert.Equal(obstacle, navilog.Contains("障害物　検出停止ステータス： 8"))
+        Assert.Equal(obstacle, navilog.Contains("障害物"))
+        Assert.Equal(obstacle, lines.Contains("1,1,12,2380,1770"))
     End Sub
 
     <Fact>
