@@ -151,16 +151,6 @@ Public Module Ui
             End Sub)
     End Sub
 
-    ''' <summary>On the UI thread: runs the action once, after the given time, while the steps go on.</summary>
-    Public Sub After(ByVal milliseconds As Integer, ByVal action As Action)
-        Dim t As New System.Windows.Forms.Timer With {.Interval = milliseconds}
-        AddHandler t.Tick, Sub()
-                               t.Stop()
-                               action()
-                           End Sub
-        t.Start()
-    End Sub
-
     ''' <summary>The newest file in the working folder whose name ends so.</summary>
     Public Function Newest(ByVal ending As String) As String
         Return New DirectoryInfo(Work).GetFiles("*" & ending).OrderBy(Function(f) f.LastWriteTimeUtc).Last().FullName
