@@ -29,8 +29,9 @@ Public Class VisionTests
     ''' <summary>A real click on the picture, through the X server, as the user's mouse gives it.</summary>
     Private Shared Sub ClickOn(ByVal box As PictureBox, ByVal x As Integer, ByVal y As Integer, ByVal done As Func(Of Boolean))
         Dim window As Form = box.FindForm()
-        window.TopMost = True
-        ' The window is given time to be mapped and drawn on top before the click.
+        ' Raised, as X stacks a window where it was made and TopMost needs a window manager; then
+        ' given time to be drawn on top before the click.
+        window.BringToFront()
         Dim settle As Stopwatch = Stopwatch.StartNew()
         Do While settle.ElapsedMilliseconds < 700
             Application.DoEvents()
@@ -39,7 +40,6 @@ Public Class VisionTests
         Dim p As Point = box.PointToScreen(New Point(x, y))
         Process.Start("xdotool", "mousemove " & p.X & " " & p.Y & " click 1")
         Assert.True(WaitFor(done, 10))
-        window.TopMost = False
     End Sub
 
     <Fact>
