@@ -313,6 +313,8 @@ Public Class frmVision1
 
 
     Private Sub picLeftCam_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles picLeftCam.MouseDown
+        ' Before any image is read or captured there is nothing to sample or to choose on.
+        If Me.picLeftCam.Image Is Nothing Then Exit Sub
         Dim bmp As Bitmap = New Bitmap(Me.picLeftCam.Image)
         Dim col As System.Drawing.Color
         Dim col_buf As String = ""
@@ -376,10 +378,13 @@ Public Class frmVision1
             ChangeROI_R(0)
 
         End If
+        bmp.Dispose()
 
     End Sub
 
     Private Sub picRightCam_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles picRightCam.MouseDown
+        ' Before any image is read or captured there is nothing to sample or to choose on.
+        If Me.picRightCam.Image Is Nothing Then Exit Sub
         Dim bmp As Bitmap = New Bitmap(Me.picRightCam.Image)
         Dim col As System.Drawing.Color
         Dim col_buf As String = ""
@@ -409,6 +414,7 @@ Public Class frmVision1
             Me.pictColorSample.BackColor = col
             Me.txtMessages.AppendText(col_buf)
         End If
+        bmp.Dispose()
 
     End Sub
 
@@ -465,6 +471,8 @@ Public Class frmVision1
         Dim matchloop As Integer
         Dim max_matchloop As Integer
         Dim str_message As String
+        ' Before both images are read or captured there is nothing to match.
+        If Me.picLeftCam.Image Is Nothing Or Me.picRightCam.Image Is Nothing Then Exit Sub
         If Me.chkLineRecog.Checked = True Then
             FileOpen(1, report_fname, OpenMode.Output)
             ' Values.ROI_X itself is the loop variable, so after the scan it sits 8 below the last

@@ -100,6 +100,8 @@ Public Class img1
         End If
 
         pict.Dispose()
+        blue_pen.Dispose()
+        red_pen.Dispose()
 
 
         ' Every block is drawn as a 2×2 cell whatever ROI_magni is; a 64-pixel-wide ROI with
@@ -166,7 +168,9 @@ Public Class img1
                 point_num = point_num + 1
 
                 ' 色指定には色選択部の色を指定(draw,bmp,fillで色指定)
-                pict.FillRectangle(New SolidBrush(ColorTranslator.FromOle(RGB(red_L, green_L, blue_L))), x_L, y_L, x_num, y_num)
+                Using block_brush As New SolidBrush(ColorTranslator.FromOle(RGB(red_L, green_L, blue_L)))
+                    pict.FillRectangle(block_brush, x_L, y_L, x_num, y_num)
+                End Using
                 x_L = x_L + x_num
 
             Next
@@ -177,6 +181,7 @@ Public Class img1
         Values.vector_num = point_num
 
         pict.Dispose()
+        bmp_L.Dispose()
     End Sub
 
 
@@ -230,6 +235,8 @@ Public Class img1
         End If
 
         pict.Dispose()
+        blue_pen.Dispose()
+        red_pen.Dispose()
 
         x_num = 2
         y_num = 2
@@ -283,7 +290,9 @@ Public Class img1
                 point_num = point_num + 1
 
                 ' 色指定には色選択部の色を指定(draw,bmp,fillで色指定)
-                pict.FillRectangle(New SolidBrush(ColorTranslator.FromOle(RGB(red_R, green_R, blue_R))), x_R, y_R, x_num, y_num)
+                Using block_brush As New SolidBrush(ColorTranslator.FromOle(RGB(red_R, green_R, blue_R)))
+                    pict.FillRectangle(block_brush, x_R, y_R, x_num, y_num)
+                End Using
                 x_R = x_R + x_num
 
             Next
@@ -294,6 +303,7 @@ Public Class img1
         Values.vector_num = point_num
 
         pict.Dispose()
+        bmp_R.Dispose()
 
     End Sub
 

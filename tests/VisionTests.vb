@@ -93,6 +93,20 @@ Public Class VisionTests
     End Sub
 
     <Fact>
+    Public Sub Clicks_before_any_image_do_nothing()
+        Run(Sub()
+                Dim v As frmVision1 = Forms.frmVision1
+                v.picLeftCam.Image = Nothing
+                v.picRightCam.Image = Nothing
+                Click(v, "picLeftCam_MouseDown", New MouseEventArgs(MouseButtons.Left, 1, 170, 120, 0))
+                Click(v, "picRightCam_MouseDown", New MouseEventArgs(MouseButtons.Left, 1, 170, 120, 0))
+                v.txtMessages.Clear()
+                Click(v, "btnAreaMatch_Click")
+                Assert.Equal("", v.txtMessages.Text)
+            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Colour_samples_are_taken_and_saved()
         Dim saved As String = Path.Combine(Work, "samples.dat")
         Run(Sub()
