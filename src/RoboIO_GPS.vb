@@ -11,6 +11,7 @@ Public Class RoboIO_GPS
 
     ''' <summary>
     ''' If the port fails to open, a message is shown and the sub returns with org_data unchanged.
+    ''' If the receiver sends nothing for 10 seconds, the port is closed and org_data is left empty.
     ''' </summary>
     Shared Sub read_GPS0(ByRef org_data As String)
         Dim in_buffer(256) As Byte
@@ -32,14 +33,15 @@ Public Class RoboIO_GPS
             Return
         End Try
         ' Stale input is dropped first, then the loop waits, pumping UI messages, until more than
-        ' 114 bytes are buffered.
+        ' 114 bytes are buffered or 10 seconds have passed.
         frmMain.SerialPort2.DiscardInBuffer()
+        Dim waited As Stopwatch = Stopwatch.StartNew()
         Do
             Application.DoEvents()
             inp_byte = frmMain.SerialPort2.BytesToRead
-        Loop Until inp_byte > 114
+        Loop Until inp_byte > 114 Or waited.ElapsedMilliseconds > 10000
 
-        frmMain.SerialPort2.Read(in_buffer, 0, 114)
+        If inp_byte > 114 Then frmMain.SerialPort2.Read(in_buffer, 0, 114)
 
         org_data = ""
         guest = 0

@@ -47,8 +47,7 @@ Public Class frmGPSTest
 
         moving_flg = True
         avoid_flg = 0
-        ' abort_flg is cleared only here. While it stays set, a newly started GPS reader stops
-        ' before reading any line.
+        ' abort_flg is cleared here and when the GPS reader starts, so a stop ends both.
         abort_flg = False
 
         dist_decision = CDbl(txtDistUnit.Text)
@@ -368,6 +367,7 @@ Public Class frmGPSTest
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
 
         lastGPSdata = ""
+        abort_flg = False
         ' RunWorkerAsync throws while the worker is busy, and disabling Button3 keeps it from
         ' being started twice.
         bakGPS_read.RunWorkerAsync()
@@ -398,9 +398,11 @@ Public Class frmGPSTest
         FileName = ""
 
         get_unique_fname(FileName, "_GPS_Navilog.txt")
-        FileOpen(1, FileName, OpenMode.Output)
-        Print(1, txtNavilog.Text)
-        FileClose(1)
+        ' A free number, as homing may hold number 1 open for its path file meanwhile.
+        Dim file_number As Integer = FreeFile()
+        FileOpen(file_number, FileName, OpenMode.Output)
+        Print(file_number, txtNavilog.Text)
+        FileClose(file_number)
 
         txtPathFilename.Text = FileName
 
@@ -517,11 +519,15 @@ Public Class frmGPSTest
             ' Abort is seen only between lines, because ReadLine blocks until the next line
             ' arrives.
             If abort_flg = True Then
-                Button3.BackColor = Values.org_back_color
-                Button1.Enabled = False
-                Button3.Enabled = True
                 frmMain.SerialPort2.Close()
+                frmMain.SerialPort3.Close()
                 FileClose(2)
+                ' The buttons belong to the UI thread, so they are set there.
+                BeginInvoke(Sub()
+                                Button3.BackColor = Values.org_back_color
+                                Button1.Enabled = False
+                                Button3.Enabled = True
+                            End Sub)
                 bakGPS_read.Dispose()
 
                 Exit Do
@@ -542,7 +548,8 @@ Public Class frmGPSTest
                 PrintLine(2, lblSpeed.Text)
             End If
 
-            If chkCompass.Checked = True Then
+            ' A compass port that failed to open is left out, and the GPS lines are still logged.
+            If chkCompass.Checked = True And frmMain.SerialPort3.IsOpen Then
 
                 ' 読み込みトリガー（6.4ms遅延）
                 frmMain.SerialPort3.WriteLine("29")
@@ -675,6 +682,8 @@ Public Class frmGPSTest
             ' ---    オリジナルから読み込む
             get_NMEA_line("$GPGGA", NMEA_origine, ret_code, 11)
             If ret_code = 0 Then
+                ' Lines after the last GPGGA end the file; only a file with none is an error.
+                If N_degi <> "" Then Exit Do
                 Result = MsgBox("エラー！指定のパスファイルにＧＰＧＧＡセンテンスがありませんでした。", vbInformation)
                 FileClose(11)
                 FileClose(13)

@@ -9,7 +9,6 @@ Public Class GpsTests
 
     Private Shared Sub StartReading(ByVal compass As Boolean)
         Dim g As frmGPSTest = Forms.frmGPSTest
-        g.abort_flg = False
         g.chkCompass.Checked = compass
         Click(g, "Button3_Click")
         Assert.True(WaitFor(Function() g.lastGPSdata <> "", 10))
@@ -21,19 +20,51 @@ Public Class GpsTests
         Assert.True(WaitFor(Function() Not g.bakGPS_read.IsBusy, 10))
     End Sub
 
+    ''' <summary>Whether this process still holds open the pty that the port name links to.</summary>
+    Private Shared Function HeldOpen(ByVal port As String) As Boolean
+        Dim shell As New ProcessStartInfo("sh", "-c 'readlink -f " & Path.Combine(Work, port) & "; readlink /proc/" & Process.GetCurrentProcess().Id & "/fd/*'") With {
+            .UseShellExecute = False, .RedirectStandardOutput = True}
+        Dim lines() As String = Process.Start(shell).StandardOutput.ReadToEnd().Split(ChrW(10))
+        Return lines.Skip(1).Contains(lines(0))
+    End Function
+
     <Fact>
     Public Sub Continuous_reading_logs_the_lines_and_the_compass()
         File.WriteAllLines(Path.Combine(Work, "angles.txt"), {"heading,90.0", "pitch,-5.0", "roll,-12.3"})
-        Run(Sub()
-                StartReading(True)
-                Click(Forms.frmGPSTest, "Button1_Click")
-                Assert.Equal(last_gga, Forms.frmGPSTest.txtN_deg.Text)
-                StopReading()
-            End Sub)
-        Dim log As String() = File.ReadAllLines(Newest("_path.txt"))
-        Assert.Contains(last_gga, log)
-        Assert.Contains("$MG1,0384FFCEFF85", log)
-        Assert.Contains("$MG2, 90,-5,-12.3", log)
+        ' Started again after a stop, it opens both ports again and logs to a new file. A control
+        ' touched from the reader's thread throws, as under a debugger, and would skip the closing.
+        For started As Integer = 1 To 2
+            Run(Sub()
+                    Control.CheckForIllegalCrossThreadCalls = True
+                    StartReading(True)
+                    Click(Forms.frmGPSTest, "Button1_Click")
+                    Assert.Equal(last_gga, Forms.frmGPSTest.txtN_deg.Text)
+                    StopReading()
+                End Sub)
+            Assert.False(HeldOpen("COM16") OrElse HeldOpen("COM17"))
+            Dim log As String() = File.ReadAllLines(Newest("_path.txt"))
+            Assert.Contains(last_gga, log)
+            Assert.Contains("$MG1,0384FFCEFF85", log)
+            Assert.Contains("$MG2, 90,-5,-12.3", log)
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub Reading_goes_on_without_the_compass_when_its_port_fails_to_open()
+        Dim link As String = Path.Combine(Work, "COM17")
+        File.Move(link, link & ".away")
+        Messages.Clear()
+        Try
+            Run(Sub()
+                    StartReading(True)
+                    Assert.False(WaitFor(Function() Not Forms.frmGPSTest.bakGPS_read.IsBusy, 3))
+                    StopReading()
+                End Sub)
+        Finally
+            File.Move(link & ".away", link)
+        End Try
+        Assert.Contains("エラー！シリアルポートＣｈ３のオープンに失敗しました。", Messages)
+        Assert.DoesNotContain(File.ReadAllLines(Newest("_path.txt")), Function(l) l.StartsWith("$MG"))
     End Sub
 
     ''' <summary>Also with an obstacle: a PSD limit of 200 in the move window and the right PSD at
@@ -63,7 +94,7 @@ Public Class GpsTests
                                                 Dim gone As Boolean = False
                                                 AddHandler watch.Tick, Sub()
                                                                            If Not gone AndAlso g.txtNavilog.Text.Contains("ステータス： 8") Then Readings() : gone = True
-                                                                           If g.txtNavilog.Text.Contains("旋回中") Then watch.Stop() : Click(g, "Button5_Click")
+                                                                           If g.txtNavilog.Text.Contains("旋回中") Then watch.Stop() : Click(g, "btnNaviSave_Click") : Click(g, "Button5_Click")
                                                                        End Sub
                                                 watch.Start()
                                                 Click(g, "Button2_Click")
@@ -72,6 +103,8 @@ Public Class GpsTests
                                             End Sub)
         Dim navilog As String = Nothing
         Run(Sub() navilog = Forms.frmGPSTest.txtNavilog.Text)
+        ' The log is saved while homing holds the path file open.
+        Assert.Contains("旋回中（角度：90°）", File.ReadAllText(Newest("_GPS_Navilog.txt")))
         Assert.Contains("目的地に到着", navilog)
         Assert.Contains("ループ初回例外処理", navilog)
         Assert.Contains("旋回中（角度：90°）", navilog)

@@ -40,6 +40,19 @@ Public Class RuleTests
                     Assert.Equal({35.0, 41.568, 139.0, 35.765}, {position.N_deg, position.N_min, position.E_deg, position.E_min})
                 End Sub)
         End Using
+        ' A silent receiver: the wait ends after 10 s with nothing read, before the late sentences.
+        Dim link As String = Path.Combine(Work, "COM20")
+        Dim silent As Process = Process.Start("socat", "pty,raw,echo=0,link=" & link & " ""SYSTEM:sleep 13; cat " & Path.Combine(Work, "at.txt") & """")
+        Assert.True(Threading.SpinWait.SpinUntil(Function() File.Exists(link), 5000))
+        Run(Sub()
+                Dim data As String = "old"
+                Forms.frmMain.comboComID2.Text = "COM20"
+                RoboIO_GPS.read_GPS0(data)
+                Forms.frmMain.comboComID2.Text = "COM16"
+                Assert.Equal("", data)
+                Assert.False(Forms.frmMain.SerialPort2.IsOpen)
+            End Sub)
+        silent.Kill()
     End Sub
 
     <Fact>
