@@ -66,7 +66,7 @@ Public Class RoboIO_Move
 
 
         '回転角度の算出
-        If target_y >= 0 Then
+        If target_y > 0 Then
             ww1 = -end_of_arc(1) + arc(0)
             ww2 = end_of_arc(0)
             turn_q = Math.Atan2(ww2, ww1)
@@ -144,7 +144,7 @@ Public Class RoboIO_Move
         End If
 
         '回転角度の算出
-        If target_y >= 0 Then
+        If target_y > 0 Then
             ww1 = -end_of_arc(1) + arc(0)
             ww2 = end_of_arc(0)
             turn_q = Math.Atan2(ww2, ww1)
@@ -345,11 +345,11 @@ Public Class RoboIO_Move
 
         '初期化
         max_sum = 0
-        b_result = -1
+        b_result = 0
 
         ' 最も大きい値とブロックナンバーを得る
         For n_bl = 0 To 2
-            ' The strict < keeps the lower block number on ties.
+            ' The strict < keeps the lower block number on ties, and block 0 when no sum is above 0.
             If max_sum < block_sum(n_bl) Then
                 max_sum = block_sum(n_bl)
                 b_result = n_bl

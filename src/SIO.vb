@@ -38,7 +38,7 @@ Public Class SIO
             ' DoEvents keeps the form responsive while waiting for the reply bytes.
             Do
                 Application.DoEvents()
-            Loop While frmMain.SerialPort1.BytesToRead < 2
+            Loop While waiting_for(2)
             frmMain.SerialPort1.Read(data, 0, 2)
             flg_running = data(0)
             ' The count is one byte, so only 0 to 255 comes back here.
@@ -59,7 +59,7 @@ Public Class SIO
         Try
             Do
                 Application.DoEvents()
-            Loop While frmMain.SerialPort1.BytesToRead < 2
+            Loop While waiting_for(2)
             frmMain.SerialPort1.Read(data, 0, 2)
             PSD_raw2mm(data(0), right_dist)
             PSD_raw2mm(data(1), left_dist)
@@ -78,7 +78,7 @@ Public Class SIO
         Try
             Do
                 Application.DoEvents()
-            Loop While frmMain.SerialPort1.BytesToRead < 2
+            Loop While waiting_for(2)
             frmMain.SerialPort1.Read(data, 0, 2)
             ' The reply is a big-endian 16-bit count, high byte first.
             dist_m = data(0) * 256 + data(1)
@@ -104,7 +104,7 @@ Public Class SIO
         Try
             Do
                 Application.DoEvents()
-            Loop While frmMain.SerialPort1.BytesToRead < 2
+            Loop While waiting_for(2)
             frmMain.SerialPort1.Read(data, 0, 2)
             raw_data = data(0) * 256 + data(1)
             ' The table file is read again on every call.
@@ -219,7 +219,7 @@ Public Class SIO
         Try
             Do
                 Application.DoEvents()
-            Loop While frmMain.SerialPort1.BytesToRead < 6
+            Loop While waiting_for(6)
             frmMain.SerialPort1.Read(data, 0, 6)
             ' The reply order is Y, X, Z, each one big-endian.
             Y = data(0) * 256 + data(1)
@@ -250,7 +250,7 @@ Public Class SIO
         Try
             Do
                 Application.DoEvents()
-            Loop While frmMain.SerialPort1.BytesToRead < 1
+            Loop While waiting_for(1)
             frmMain.SerialPort1.Read(data, 0, 1)
             ' Subtracting 48 turns an ASCII digit into its value, so '1' (49) becomes 1.
             flg_running = data(0) - 48
@@ -265,6 +265,17 @@ Public Class SIO
 
 #Region "通信プロトコル基本ルーチン"
 
+    ''' <summary>最後のコマンドを送ってからの時間</summary>
+    Private Shared since_command As New Stopwatch
+
+    ''' <summary>受信したバイトがcountに満たない間Trueを返す</summary>
+    ''' <remarks>コマンドを送ってからReadTimeoutを過ぎるとTimeoutExceptionを投げる</remarks>
+    Public Shared Function waiting_for(ByVal count As Integer) As Boolean
+        If frmMain.SerialPort1.BytesToRead >= count Then Return False
+        If since_command.ElapsedMilliseconds > frmMain.SerialPort1.ReadTimeout Then Throw New TimeoutException()
+        Return True
+    End Function
+
     ''' <summary>通信プロトコールに適合する文字を送信する</summary>
     ''' <param name="command">作動の仕方を指令する文字列,1文字</param>
     Public Shared Sub write_command(ByVal command As Char)
@@ -275,10 +286,11 @@ Public Class SIO
         send_data(0) = Asc(command)
 
         frmMain.SerialPort1.Write(send_data, 0, 1)
+        since_command.Restart()
         Try
             Do
                 Application.DoEvents()
-            Loop While frmMain.SerialPort1.BytesToRead < 1
+            Loop While waiting_for(1)
             frmMain.SerialPort1.Read(receive_data, 0, 1)
 
         Catch ex As TimeoutException
@@ -312,7 +324,7 @@ Public Class SIO
         Try
             Do
                 Application.DoEvents()
-            Loop While frmMain.SerialPort1.BytesToRead < 1
+            Loop While waiting_for(1)
             frmMain.SerialPort1.Read(receive_data, 0, 1)
             data = receive_data(0)
         Catch ex As TimeoutException
@@ -343,7 +355,7 @@ Public Class SIO
         Try
             Do
                 Application.DoEvents()
-            Loop While frmMain.SerialPort1.BytesToRead < 2
+            Loop While waiting_for(2)
             frmMain.SerialPort1.Read(receive_data, 0, 2)
             data = receive_data(0) * 256 + receive_data(1)
         Catch ex As TimeoutException

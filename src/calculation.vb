@@ -42,8 +42,8 @@ Public Class Calc_2D
 
         Dim cp_min As Double = 0
         Dim i, j As Integer
-        For i = 0 To i = 1
-            For j = 0 To j = 2
+        For i = 0 To 1
+            For j = 0 To 1
                 If center(i, j) < cp_min Then
                     cp_min = center(i, j)
                 End If
@@ -72,7 +72,7 @@ Public Class Calc_2D
         temp(0) = x_t1 - x_a1
         temp(1) = y_t1 - y_a1
         max_ = (temp(0) * temp(0) + temp(1) * temp(1)) ^ 0.5
-        If max_ > max_t Then
+        If max_ > max_t Or max_ < Abs(max_ab - max_a) Then
             '2円は接していないのでプログラム中断
             Return -1
         End If
@@ -98,7 +98,6 @@ Public Class Calc_2D
 
         '以下は2つめの交点座標を求める
         Dim p1 As Double
-        Dim t1 As Double
 
         Dim x_cr2 As Double
         Dim y_cr2 As Double
@@ -107,13 +106,10 @@ Public Class Calc_2D
         Dim q1 As Double
         Dim b1 As Double
 
-        ' The second point mirrors the first across the centre line. Equal x was handled earlier,
-        ' so xyero1(0) is nonzero here.
-        p1 = xyero1(1) / xyero1(0)
-        t1 = xyero2(1) / xyero2(0)
-        a0 = p1 * x_a1 - t1 * x_cr1 + y_cr1 - y_a1
-        a0 /= p1 - t1
-        b1 = p1 * (a0 - x_a1) + y_a1
+        ' The second point mirrors the first across the centre line, through the foot of the
+        ' perpendicular from the first point, max_ab * cos_ along that line.
+        a0 = max_ab * cos_ * xyero1(0) + x_a1
+        b1 = max_ab * cos_ * xyero1(1) + y_a1
         p1 = a0 - x_cr1
         q1 = b1 - y_cr1
         x_cr2 = (p1 * p1 + q1 * q1) ^ 0.5

@@ -3,6 +3,8 @@ Partial Public Class frmJoint
     Dim ar_radiobutton(7) As RadioButton
     Dim inter_motion_data(7, 32, 9) As Integer
     Dim inter_motion_datanum(7) As Integer
+    ' True while a run's motion log is open as file number 1, whatever the box shows meanwhile.
+    Dim motion_log_open As Boolean
     Public dist_count0, dist_count1, dist_count2 As Integer
     Public flg_running As Integer
     Public dist_limit As Double
@@ -177,11 +179,11 @@ Partial Public Class frmJoint
         SIO.write_command("f"c)
 
         Try
-            ' Polls for one reply byte with no timeout and keeps the UI pumping. If the device
-            ' never answers, this loop never ends.
+            ' Polls for one reply byte and keeps the UI pumping. If the device never answers, the
+            ' wait ends in a TimeoutException once the port's read timeout has passed.
             Do
                 Application.DoEvents()
-            Loop While (frmMain.SerialPort1.BytesToRead < 1)
+            Loop While SIO.waiting_for(1)
             frmMain.SerialPort1.Read(rbuf, 0, 1)
             ' The reply is an ASCII digit, so subtracting "0" gives 0 to 7. Any other byte shows
             ' only the number, with no direction label.
@@ -214,7 +216,7 @@ Partial Public Class frmJoint
         Try
             Do
                 Application.DoEvents()
-            Loop While (frmMain.SerialPort1.BytesToRead < 1)
+            Loop While SIO.waiting_for(1)
             frmMain.SerialPort1.Read(rbuf, 0, 1)
             ' The raw byte value, 0 to 255, is shown unchanged.
             i4 = rbuf(0)
@@ -277,6 +279,7 @@ Partial Public Class frmJoint
             ' File number 1 is shared by all three run buttons and closed in the timer when the
             ' run ends. Only one logged run can be open at a time.
             FileOpen(1, fname, OpenMode.Output)
+            motion_log_open = True
         End If
 
         If chkTouchStart.Checked Then
@@ -338,7 +341,7 @@ Partial Public Class frmJoint
         Dim d5 As Integer
         Dim speed As Double
 
-        If chkMotionlog.Checked Then
+        If motion_log_open Then
             SIO.read_accel(i3, i4, i5)
             SIO.read_PSD(d2, d1)
             SIO.get_sonic_dist(d)
@@ -446,8 +449,9 @@ Partial Public Class frmJoint
                 Button16.BackColor = Color.Red
                 Button17.BackColor = Color.Red
             End If
-            If (chkMotionlog.Checked) Then
+            If (motion_log_open) Then
                 FileClose(1)
+                motion_log_open = False
             End If
         Else
 
@@ -482,6 +486,7 @@ Partial Public Class frmJoint
         If (chkMotionlog.Checked) Then
             utils1.get_unique_fname(fname, ".csv")
             FileOpen(1, fname, OpenMode.Output)
+            motion_log_open = True
         End If
 
         If chkTouchStart.Checked Then
@@ -544,6 +549,7 @@ Partial Public Class frmJoint
         If (chkMotionlog.Checked) Then
             utils1.get_unique_fname(fname, ".csv")
             FileOpen(1, fname, OpenMode.Output)
+            motion_log_open = True
         End If
 
         If (chkTouchStart.Checked) Then

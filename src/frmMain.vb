@@ -126,8 +126,8 @@ Public Class frmMain
         End If
         s0 = TextBox1.Text
         ' Input is expected as "x,y", e.g. "10,-5" gives goal_x 10 and goal_y -5. Val reads
-        ' non-numeric text as 0.
-        ss = s0.Split(","c)
+        ' non-numeric text as 0, and the comma added here makes a missing y 0 as well.
+        ss = (s0 & ",").Split(","c)
         goal_x = Val(ss(0))
         goal_y = Val(ss(1))
 

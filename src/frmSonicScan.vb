@@ -64,8 +64,8 @@ Public Class frmSonicScan
         txtMessages.AppendText(vbCrLf)
 
         For j = 0 To (i - 1)
-            st_i = Format(j, "##") : st_i = st_i.PadLeft(3)
-            ed_i = Format(distance(j), "####") : ed_i = ed_i.PadLeft(6)
+            st_i = Format(j, "#0") : st_i = st_i.PadLeft(3)
+            ed_i = Format(distance(j), "###0") : ed_i = ed_i.PadLeft(6)
             txtMessages.AppendText(st_i + ":" + ed_i + vbCrLf)
         Next
         txtMessages.Refresh()

@@ -69,9 +69,10 @@ Public Class utils1
 
         Do While Not EOF(3)
             st_data = LineInput(3)
+            ' Each line is "key,value". A line without a comma, such as a blank last line, is
+            ' skipped; every other line takes one row, so the table must have at least one row.
+            If InStr(st_data, ",") = 0 Then Continue Do
             i_data_code = st_data.Split(",")
-            ' Each line is "key,value". Every line read takes one row, so the table must have at
-            ' least one row.
             sensor_table.sensor_table(sensor_table.data_number, 0) = Val(i_data_code(0))
             sensor_table.sensor_table(sensor_table.data_number, 1) = Val(i_data_code(1))
             If sensor_table.data_number = 0 Then

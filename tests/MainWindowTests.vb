@@ -16,6 +16,28 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
+    Public Sub A_silent_board_times_out_with_a_message()
+        ' No board on the port: the other end only answers "M", five seconds late.
+        Dim link As String = Path.Combine(Work, "COM19")
+        Dim board As Process = Process.Start("socat", "pty,raw,echo=0,link=" & link & " ""SYSTEM:sleep 5; printf M; sleep 30""")
+        Assert.True(Threading.SpinWait.SpinUntil(Function() File.Exists(link), 5000))
+        Messages.Clear()
+        Run(Sub()
+                Dim m As frmMain = Forms.frmMain
+                If m.SerialPort1.IsOpen Then Click(m, "btnComSwitch_Click")
+                m.comboComID.Text = "COM19"
+                Dim waited As Stopwatch = Stopwatch.StartNew()
+                Click(m, "btnComSwitch_Click")
+                waited.Stop()
+                Click(m, "btnComSwitch_Click")
+                m.comboComID.Text = "COM15"
+                Assert.InRange(waited.ElapsedMilliseconds, 1000, 4000)
+            End Sub)
+        board.Kill()
+        Assert.Contains("通信エラーです。ロボットが規定時間以内に応答しません", Messages)
+    End Sub
+
+    <Fact>
     Public Sub Temperature_comes_through_sensor_table()
         Reset()
         Run(Sub()
@@ -75,5 +97,12 @@ Public Class MainWindowJobTests
         Assert.Equal(2, runs.Count)
         Assert.StartsWith("1,1,", runs(0)) : Assert.EndsWith(",1130,1795", runs(0))
         Assert.StartsWith("1,1,", runs(1)) : Assert.EndsWith(",1755,1795", runs(1))
+        ' A goal with no comma is x alone, and y is 0 as Val reads the missing part.
+        lines = Sent(Sub()
+                         Forms.frmMain.TextBox1.Text = "2"
+                         Click(Forms.frmMain, "btnTesting_Click")
+                         Assert.True(WaitFor(Function() Not Forms.frmJoint.Timer_moving.Enabled, 30))
+                     End Sub)
+        Assert.Contains("1,1,21,1755,1795", lines)
     End Sub
 End Class

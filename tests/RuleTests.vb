@@ -111,6 +111,8 @@ Public Class RuleTests
         Assert.Equal(0, Calc_2D.crcir(center, {5.0, 5.0}, cross))
         Assert.Equal({-4.0, 3.0, 4.0, 3.0}, {center(0, 0), center(0, 1), center(1, 0), center(1, 1)})
         Assert.Equal(-1, Calc_2D.crcir(New Double(,) {{0, 0}, {0, 20}}, {1.0, 1.0}, cross))
+        ' A small circle wholly inside a larger one does not meet it.
+        Assert.Equal(-1, Calc_2D.crcir(New Double(,) {{0, 0}, {1, 0}}, {5.0, 1.0}, cross))
     End Sub
 
     <Fact>
@@ -121,6 +123,10 @@ Public Class RuleTests
         Assert.Equal({0.8, 0.4}, end_of_arc.Select(Function(v) Math.Round(v, 6)))
         Assert.Equal(Math.Atan2(0.8, 0.6), turn_q, 6)
         Assert.Equal(2.0, dist2go, 6)
+        ' A target level with the turning circle's centre: the centres share y.
+        RoboIO_Move.go_coo1(2, -1, 1, turn_q, end_of_arc, dist2go)
+        Assert.Equal(-Math.PI / 6, turn_q, 6)
+        Assert.Equal(Math.Sqrt(3), dist2go, 6)
     End Sub
 
     <Fact>
@@ -149,12 +155,16 @@ Public Class RuleTests
     <Fact>
     Public Sub Avoid_stays_when_everything_is_near_and_turns_to_the_open_side()
         Reset()
-        Run(Sub()
-                Dim dx, dy, dq As Double
-                Dim ret_flg As Integer
-                RoboIO_Move.avoid(dx, dy, dq, ret_flg)
-                Assert.Equal(-1, ret_flg)
-            End Sub)
+        ' Sonar 0 is no echo at all, where every block sums to 0.
+        For Each sonar As String In {"2940", "0"}
+            Readings("sonar," & sonar)
+            Run(Sub()
+                    Dim dx, dy, dq As Double
+                    Dim ret_flg As Integer
+                    RoboIO_Move.avoid(dx, dy, dq, ret_flg)
+                    Assert.Equal(-1, ret_flg)
+                End Sub)
+        Next
         Readings("sonar,30000")
         Dim lines As List(Of String) = Sent(Sub()
                                                 Dim dx, dy, dq As Double
