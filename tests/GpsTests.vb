@@ -33,9 +33,9 @@ Public Class GpsTests
         File.WriteAllLines(Path.Combine(Work, "angles.txt"), {"heading,90.0", "pitch,-5.0", "roll,-12.3"})
         ' Started again after a stop, it opens both ports again and logs to a new file. A control
         ' touched from the reader's thread throws, as under a debugger, and would skip the closing.
+        Control.CheckForIllegalCrossThreadCalls = True
         For started As Integer = 1 To 2
             Run(Sub()
-                    Control.CheckForIllegalCrossThreadCalls = True
                     StartReading(True)
                     Click(Forms.frmGPSTest, "Button1_Click")
                     Assert.Equal(last_gga, Forms.frmGPSTest.txtN_deg.Text)
@@ -47,6 +47,7 @@ Public Class GpsTests
             Assert.Contains("$MG1,0384FFCEFF85", log)
             Assert.Contains("$MG2, 90,-5,-12.3", log)
         Next
+        Control.CheckForIllegalCrossThreadCalls = False
     End Sub
 
     <Fact>
