@@ -370,7 +370,7 @@ Public Class SIO
     ''' <param name="raw_data">赤外線PSDから入力されるraw値</param>
     ''' <param name="mm_data">計算されたmm単位の距離</param>
     Public Shared Sub PSD_raw2mm(ByVal raw_data As Integer, ByRef mm_data As Integer)
-        Dim x As Double = CDbl(raw_data)
+        Dim x As Double = raw_data
         Dim output As Double
 
         ' Raw values of 15 or less all map to a fixed 800 mm.

@@ -50,7 +50,7 @@ Public Class frmGPSTest
         ' abort_flg is cleared here and when the GPS reader starts, so a stop ends both.
         abort_flg = False
 
-        dist_decision = CDbl(txtDistUnit.Text)
+        dist_decision = txtDistUnit.Text
         branch = 0
         ' Bit 0 of branch enables the touch-sensor abort.
         If chkTouchAbort.Checked = True Then
@@ -59,15 +59,15 @@ Public Class frmGPSTest
 
         NMEA_this = ""
 
-        dist_start_end = CDbl(txtDistUnit.Text)
+        dist_start_end = txtDistUnit.Text
         ' ComboBox1 (1 to 5) is passed to the move calls as stop_flg.
-        stop_flg = CInt(ComboBox1.Text)
+        stop_flg = ComboBox1.Text
 
 
         Dim filename2 As String
         filename2 = txtPathFilename.Text
 
-        dist_goal = 0.0F
+        dist_goal = 0.0
 
         ' lastPosition and lastGPSdata are filled only by bakGPS_read, so homing refuses to start
         ' without it.
@@ -114,7 +114,7 @@ Public Class frmGPSTest
         ' *** START Main loop
         Do
             ' GPSきちっと取れてる？
-            If lastPosition.E_deg = 0.0F Then
+            If lastPosition.E_deg = 0.0 Then
                 ' An E_deg of 0 is taken as no satellite fix. The loop ends and the path file is
                 ' closed after it.
                 Result = MsgBox("エラー！ＧＰＳが衛星を捕捉していません。", vbInformation)
@@ -151,7 +151,7 @@ Public Class frmGPSTest
                 playerObject.SoundLocation = ".\passing_waypoint.wav"
 
                 playerObject.Play()
-                dist_goal = 0.0F
+                dist_goal = 0.0
 
                 get_NMEA_line("$GPGGA", NMEA_this, ret_code, 1)
                 If ret_code = 1 Then
@@ -216,10 +216,10 @@ Public Class frmGPSTest
                 ' Fold the heading error into -PI..PI so the robot turns the short way. Deg_course
                 ' 3.0 and move_angle -3.0 give 6.0, which folds to about -0.28 rad.
                 If angle_diff > PI Then
-                    angle_diff = -2.0F * PI + angle_diff
+                    angle_diff = -2.0 * PI + angle_diff
                 End If
                 If angle_diff < -PI Then
-                    angle_diff = 2.0F * PI + angle_diff
+                    angle_diff = 2.0 * PI + angle_diff
                 End If
 
                 ' 回転しながら直進
@@ -246,7 +246,7 @@ Public Class frmGPSTest
                         ' A stopped turn keeps only the share already covered. Turning 0.5 rad
                         ' with dist_count_target 600 and dist_count1 300 gives 0.25 rad, which
                         ' replaces the full angle_diff added above.
-                        captured_dist1 = CDbl(frmJoint.dist_count1) / dist_count_target * angle_diff
+                        captured_dist1 = frmJoint.dist_count1 / dist_count_target * angle_diff
                         move_angle = move_angle - angle_diff + captured_dist1
 
                         If frmJoint.flg_running = 8 Then
@@ -449,7 +449,7 @@ Public Class frmGPSTest
 
         ' ** チャンネルＢをオープン
         Try
-            frmMain.SerialPort2.BaudRate = CInt(frmMain.ComboBox2.Text)
+            frmMain.SerialPort2.BaudRate = frmMain.ComboBox2.Text
             frmMain.SerialPort2.PortName = frmMain.comboComID2.Text
             frmMain.SerialPort2.NewLine = vbCrLf
             frmMain.SerialPort2.Open()
@@ -467,7 +467,7 @@ Public Class frmGPSTest
 
         If chkCompass.Checked = True Then
             Try
-                frmMain.SerialPort3.BaudRate = CInt(frmMain.ComboBox3.Text)
+                frmMain.SerialPort3.BaudRate = frmMain.ComboBox3.Text
                 frmMain.SerialPort3.PortName = frmMain.comboComID3.Text
                 frmMain.SerialPort3.NewLine = vbCrLf
                 frmMain.SerialPort3.Open()
@@ -565,9 +565,9 @@ Public Class frmGPSTest
                     ' subtracts 65536.
                     str_temp(i) = Mid(comp_data2, i * 4 + 1, 4)
                     If Mid(str_temp(i), 1, 1) = "F" Then
-                        comp_temper(i) = (-65536.0 + Convert.ToInt32(str_temp(i), 16)) / 10.0F
+                        comp_temper(i) = (-65536.0 + Convert.ToInt32(str_temp(i), 16)) / 10.0
                     Else
-                        comp_temper(i) = Val("&h" & str_temp(i)) / 10.0F
+                        comp_temper(i) = Val("&h" & str_temp(i)) / 10.0
                     End If
                     gpstext_work = gpstext_work & "," & Str(comp_temper(i))
                 Next
@@ -625,8 +625,8 @@ Public Class frmGPSTest
         NMEA_this = txtN_deg.Text
         GPS.get_latitude_longitude_NMEA(NMEA_this, position(2))
 
-        dist_goal = 0.0F
-        Deg_course = 0.0F
+        dist_goal = 0.0
+        Deg_course = 0.0
         get_diffrence(position, dist_goal, Deg_course, 1)
         ' An empty format string writes the value in general format, keeping full precision for
         ' later parsing.
@@ -654,12 +654,12 @@ Public Class frmGPSTest
         Dim Result As MsgBoxResult
         Dim ret_code As Integer
 
-        offset_dist = CDbl(Val(txtOffsetDist.Text))
-        offset_course = CDbl(Val(txtOffsetDir.Text))
+        offset_dist = Val(txtOffsetDist.Text)
+        offset_course = Val(txtOffsetDir.Text)
 
         ' Only both values zero count as missing. A zero distance with a nonzero direction still
         ' runs and leaves the points unmoved.
-        If offset_dist = 0.0F And offset_course = 0.0F Then
+        If offset_dist = 0.0 And offset_course = 0.0 Then
             MsgBox("オフセット値が求まっていません。（計算操作忘れ？）", vbExclamation)
             Exit Sub
         End If
@@ -748,7 +748,7 @@ Public Class frmGPSTest
 
         ' Seconds to milliseconds, so "3" gives 3000 and "1.5" gives 1500. The form does not
         ' respond during this sleep.
-        wait_sec = CInt(Val(txtTouchWait.Text) * 1000)
+        wait_sec = Val(txtTouchWait.Text) * 1000
         Threading.Thread.Sleep(wait_sec)
 
 

@@ -22,7 +22,7 @@ Public Class frmMain
         Dim buf(64) As Byte
         If SerialPort1.IsOpen = False Then
             Try
-                SerialPort1.BaudRate = CType(ComboBox1.Text, Integer)
+                SerialPort1.BaudRate = ComboBox1.Text
                 SerialPort1.PortName = comboComID.Text
                 SerialPort1.Open()
             Catch ex As System.IO.IOException
@@ -82,7 +82,7 @@ Public Class frmMain
         Dim buf(64) As Byte
         If SerialPort3.IsOpen = False Then
             Try
-                SerialPort3.BaudRate = CType(ComboBox3.Text, Integer)
+                SerialPort3.BaudRate = ComboBox3.Text
                 SerialPort3.PortName = comboComID3.Text
                 ' CR+LF is set before Open so line-based reads and writes on this port use it.
                 SerialPort3.NewLine = Chr(13) + Chr(10)
@@ -134,27 +134,27 @@ Public Class frmMain
         frmJoint.Visible = True
         ' Speed 1..5 maps to 1845..1650. Any other value leaves TextBox2 as it was.
         If frmJoint.comboSpeed.Text = "1" Then
-            frmJoint.TextBox2.Text = CStr(1845)
+            frmJoint.TextBox2.Text = "1845"
         End If
         If frmJoint.comboSpeed.Text = "2" Then
-            frmJoint.TextBox2.Text = CStr(1800)
+            frmJoint.TextBox2.Text = "1800"
         End If
         If frmJoint.comboSpeed.Text = "3" Then
-            frmJoint.TextBox2.Text = CStr(1750)
+            frmJoint.TextBox2.Text = "1750"
         End If
         If frmJoint.comboSpeed.Text = "4" Then
-            frmJoint.TextBox2.Text = CStr(1700)
+            frmJoint.TextBox2.Text = "1700"
         End If
         If frmJoint.comboSpeed.Text = "5" Then
-            frmJoint.TextBox2.Text = CStr(1650)
+            frmJoint.TextBox2.Text = "1650"
         End If
         go_coo0(goal_x, goal_y, 1, zfirst, start_loc)
         frmJoint.Timer_moving.Start()
         frmJoint.dist_count2 = 0
         ' Each limit is stored one above the chosen value, e.g. 30 becomes 31.
         frmJoint.dist_sonic0 = Val(frmJoint.comboDistlimit.Text) + 1
-        frmJoint.dist_PSD0_R = CInt(Val(frmJoint.comboDistlimit_PSD.Text) + 1)
-        frmJoint.dist_PSD0_L = CInt(Val(frmJoint.comboDistlimit_PSD.Text) + 1)
+        frmJoint.dist_PSD0_R = Val(frmJoint.comboDistlimit_PSD.Text) + 1
+        frmJoint.dist_PSD0_L = Val(frmJoint.comboDistlimit_PSD.Text) + 1
         ' Reset before Start, so elapsed time counts from zero for this drive.
         frmJoint.stpw.Reset()
         frmJoint.stpw.Start()

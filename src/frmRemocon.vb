@@ -93,8 +93,8 @@ Public Class frmRemocon
         End If
         ' Marks the key as consumed so the text box does not also act on it.
         e.Handled = True
-        frmJoint.txtAccelNotch.Text = CStr(frmJoint.accel_notch)
-        frmJoint.txtSteeringNotch.Text = CStr(frmJoint.steering_notch)
+        frmJoint.txtAccelNotch.Text = frmJoint.accel_notch
+        frmJoint.txtSteeringNotch.Text = frmJoint.steering_notch
     End Sub
 
 End Class

@@ -28,9 +28,9 @@ Public Class frmTDS01a
         For i = 0 To 2
             str_temp = Mid(comp_data, i * 4 + 1, 4)
             If Mid(str_temp, 1, 1) = "F" Then
-                angle(i) = (-65536.0 + Convert.ToInt32(str_temp, 16)) / 10.0F
+                angle(i) = (-65536.0 + Convert.ToInt32(str_temp, 16)) / 10.0
             Else
-                angle(i) = Val("&h" & str_temp) / 10.0F
+                angle(i) = Val("&h" & str_temp) / 10.0
             End If
         Next
         txtHeading.Text = Format(angle(0), "0.0")

@@ -158,9 +158,9 @@ Public Class frmVision1
         Dim myPen As Pen = New Pen(System.Drawing.Color.Indigo)
 
         ' The radar origin is the horizontal centre, 90% down the box. For 457 x 271 that is (228,
-        ' 244), because CType rounds 228.5 to even.
-        Dim offset_X_P As Integer = CType(pictRader.Size.Width * 0.5, Integer)
-        Dim offset_Y_P As Integer = CType(pictRader.Size.Height * 0.9, Integer)
+        ' 244), because the conversion to Integer rounds 228.5 to even.
+        Dim offset_X_P As Integer = pictRader.Size.Width * 0.5
+        Dim offset_Y_P As Integer = pictRader.Size.Height * 0.9
 
         ' 5000 units span the box height. That gives 271 / 5000 = 0.0542 px per unit, so each
         ' 500-unit grid step is about 27 px.
@@ -211,18 +211,18 @@ Public Class frmVision1
 
             '注意：流用時はx_*****ブロックをy_*****に置き換える
             If line(0) = "左イメージcog x_y" Then
-                X_wrk = CType(Val(line(1)), Integer)
-                Y_wrk = CType(Val(line(2)), Integer)
+                X_wrk = Val(line(1))
+                Y_wrk = Val(line(2))
             End If
             If line(0) = "右イメージcog x_y" Then
-                X_wrk = CType(Val(line(1)), Integer)
-                Y_wrk = CType(Val(line(2)), Integer)
+                X_wrk = Val(line(1))
+                Y_wrk = Val(line(2))
             End If
             ' A position line with fewer than four fields makes line(3) throw.
             If line(0) = "対象の位置情報　　x_y_z" Then
-                X_wrk = CType(Val(line(1)), Integer)
-                Y_wrk = CType(Val(line(2)), Integer)
-                objzed = CType(Val(line(3)), Integer)
+                X_wrk = Val(line(1))
+                Y_wrk = Val(line(2))
+                objzed = Val(line(3))
                 ' Robot X is plotted upward and robot Y to the left. Example: X = 1000, Y = 200
                 ' gives ux = 228 - 10.8 → 217 and uy = 244 - 54.2 → 190. The 4 x 4 circle's box
                 ' starts at that point.
@@ -240,8 +240,8 @@ Public Class frmVision1
     Private Sub draw_objects2(ByVal target_X As Double, ByVal target_Y As Double)
         Dim myPen As Pen = New Pen(System.Drawing.Color.Indigo)
 
-        Dim offset_X_P As Integer = CType(pictRader.Size.Width * 0.5, Integer)
-        Dim offset_Y_P As Integer = CType(pictRader.Size.Height * 0.9, Integer)
+        Dim offset_X_P As Integer = pictRader.Size.Width * 0.5
+        Dim offset_Y_P As Integer = pictRader.Size.Height * 0.9
 
         ' This view puts 6000 units over the height, so its scale differs from draw_objects.
         Dim scale_P As Double = pictRader.Size.Height / 6000
@@ -359,8 +359,8 @@ Public Class frmVision1
             If disp_y < 0 Then disp_y = 0
             If (disp_x + ROI_width) > Me.picLeftCam.Width Then disp_x = (Me.picLeftCam.Width - ROI_width) - 1
             If (disp_y + ROI_height) > Me.picLeftCam.Height Then disp_y = (Me.picLeftCam.Height - ROI_height) - 1
-            Values.ROI_X = CType(disp_x, Integer)
-            Values.ROI_Y = CType(disp_y, Integer)
+            Values.ROI_X = disp_x
+            Values.ROI_Y = disp_y
             Do
                 If ((System.Windows.Forms.Control.MouseButtons _
                   And Windows.Forms.MouseButtons.Left) = Windows.Forms.MouseButtons.Left) Then

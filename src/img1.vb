@@ -80,7 +80,7 @@ Public Class img1
         red_pen = New Pen(Brushes.Red)
         ' Pixels are read from a copy of the current image, not from the picture box itself.
         bmp_L = New Bitmap(frmVision1.picLeftCam.Image)
-        pict = CType(frmVision1.picLeftCam.CreateGraphics, Graphics)
+        pict = frmVision1.picLeftCam.CreateGraphics
         roi_x_L = Values.ROI_X
         roi_y_L = Values.ROI_Y
 
@@ -120,7 +120,7 @@ Public Class img1
 
         End If
 
-        pict = CType(frmVision1.pictLeftWindow.CreateGraphics, Graphics)
+        pict = frmVision1.pictLeftWindow.CreateGraphics
 
         ' Blocks are visited row by row, so point_num is the row-major block index.
         y_L = 0
@@ -217,7 +217,7 @@ Public Class img1
         blue_pen = New Pen(Brushes.DeepSkyBlue)
         red_pen = New Pen(Brushes.Red)
         bmp_R = New Bitmap(frmVision1.picRightCam.Image)
-        pict = CType(frmVision1.picRightCam.CreateGraphics, Graphics)
+        pict = frmVision1.picRightCam.CreateGraphics
         roi_x_R = Values.ROI_X_R
         roi_y_R = Values.ROI_Y_R
 
@@ -251,7 +251,7 @@ Public Class img1
         End If
 
 
-        pict = CType(frmVision1.pictRightWindow.CreateGraphics, Graphics)
+        pict = frmVision1.pictRightWindow.CreateGraphics
 
         y_R = 0
         point_num = 0
