@@ -16,7 +16,7 @@ Public Class RoboIO_GPS
     Shared Sub read_GPS0(ByRef org_data As String)
         Dim in_buffer(256) As Byte
         Dim inp_byte As Int32
-        Dim guest As Int32
+        Dim copied As Int32
 
         Try
             frmMain.SerialPort2.BaudRate = frmMain.ComboBox2.Text
@@ -24,12 +24,12 @@ Public Class RoboIO_GPS
             frmMain.SerialPort2.Open()   'シリアルポートをオープン
         Catch excpt As System.IO.IOException
             '例外が発生した時の処理
-            Dim smple As MsgBoxResult
-            smple = MsgBox("エラー！シリアルポートＣｈＢのオープンに失敗しました。", MsgBoxStyle.Information)
+            Dim result As MsgBoxResult
+            result = MsgBox("エラー！シリアルポートＣｈＢのオープンに失敗しました。", MsgBoxStyle.Information)
             Return
         Catch excpt As System.UnauthorizedAccessException
-            Dim smple As MsgBoxResult
-            smple = MsgBox("エラー！シリアルポートＣｈＢのオープンに失敗しました。", MsgBoxStyle.Information)
+            Dim result As MsgBoxResult
+            result = MsgBox("エラー！シリアルポートＣｈＢのオープンに失敗しました。", MsgBoxStyle.Information)
             Return
         End Try
         ' Stale input is dropped first, then the loop waits, pumping UI messages, until more than
@@ -44,19 +44,19 @@ Public Class RoboIO_GPS
         If inp_byte > 114 Then frmMain.SerialPort2.Read(in_buffer, 0, 114)
 
         org_data = ""
-        guest = 0
+        copied = 0
         ' Only the first "@" within bytes 0-56 counts. The 57 characters copied from it end at
         ' index 112 at most, which is inside the 114 bytes read. Setting inp_byte to 57 ends the
         ' scan. With no "@", org_data stays empty.
         For inp_byte = 0 To 56
             If Chr(in_buffer(inp_byte)) = "@" Then
-                guest = 0
+                copied = 0
                 Do
-                    org_data = org_data & Chr(in_buffer(inp_byte + guest))
-                    guest = guest + 1
-                Loop Until guest > 56
+                    org_data = org_data & Chr(in_buffer(inp_byte + copied))
+                    copied = copied + 1
+                Loop Until copied > 56
             End If
-            If guest > 0 Then inp_byte = 57
+            If copied > 0 Then inp_byte = 57
         Next inp_byte
 
 
@@ -64,8 +64,8 @@ Public Class RoboIO_GPS
             frmMain.SerialPort2.Close()
         Catch excpt As System.IO.IOException
             '例外が発生した時の処理
-            Dim smple As MsgBoxResult
-            smple = MsgBox("エラー！シリアルポートＣｈＢのクローズに失敗しました。", MsgBoxStyle.Information)
+            Dim result As MsgBoxResult
+            result = MsgBox("エラー！シリアルポートＣｈＢのクローズに失敗しました。", MsgBoxStyle.Information)
         End Try
 
     End Sub

@@ -12,8 +12,6 @@ Public Class RoboIO_Move
         Dim center(1, 1), w1(1, 1), w2(1, 1), ww1, ww2 As Double
         Dim arc(1) As Double
         Dim start_arc_dist, end_arc_dist As Double
-        Dim cal As Calc_2D
-        cal = New Calc_2D
 
 
         '中心の設定
@@ -96,8 +94,6 @@ Public Class RoboIO_Move
         Dim start_arc_dist, end_arc_dist As Double
         Dim dist2run_m As Double
         Dim dist_run_puls As Int32
-        Dim cal As Calc_2D
-        cal = New Calc_2D
 
         '中心の設定
         arc(0) = turn_r
@@ -200,16 +196,16 @@ Public Class RoboIO_Move
     End Sub
     Public Shared Sub back0(dist_run_m As Double, power_code As Int32, abort_check As Int32)
 
-        Dim Frame_ID As Int32
+        Dim short_run_puls As Int32
         Dim dist_servo_new, turn_servo_new As Int32
         Dim dist2run_puls As Int32
 
-        ' In this order, a 100 ms run with Frame_ID (8) passed as the pulse count, a stop, and
+        ' In this order, a 100 ms run of short_run_puls (8) pulses, a stop, and
         ' another 100 ms pause all come before the real reverse run.
-        Frame_ID = 8
+        short_run_puls = 8
         dist_servo_new = frmJoint.accel_newtral + frmJoint.back_plm
         turn_servo_new = Values.joint_data_org(0)
-        Call SIO.start_moving(abort_check, Frame_ID, turn_servo_new, dist_servo_new)
+        Call SIO.start_moving(abort_check, short_run_puls, turn_servo_new, dist_servo_new)
         Threading.Thread.Sleep(100)
         Call SIO.stop_moving()
 

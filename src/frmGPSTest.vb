@@ -19,15 +19,15 @@ Public Class frmGPSTest
         Dim ret_code As Integer
         Dim moving_flg As Boolean
 
-        Dim total_avoid_dist As Double
-        Dim captured_dist1 As Double
+        Dim avoid_angle As Double
+        Dim captured_angle As Double
         Dim dist_start_end As Double    '  in meter
 
         Dim dir_new As Double
         Dim dir_last As Double
 
         Dim NMEA_this As String
-        Dim stop_flg As Integer
+        Dim power_code As Integer
         Dim torque As Byte()
         ReDim torque(2)
         Dim direction As Byte()
@@ -36,12 +36,10 @@ Public Class frmGPSTest
         Dim dist_decision As Double
         Dim Result As MsgBoxResult
         Dim dist_count_target As Integer
-        Dim GPS As New RoboIO_GPS
-        Dim MoveObj As New RoboIO_Move
         position(2) = New RoboIO_GPS.position
         Dim total_move_dist As Double
         Dim thermo As Double  '  ボディー温度
-        Dim branch As Integer
+        Dim abort_check As Integer
 
         Dim playerObject As New System.Media.SoundPlayer
 
@@ -51,17 +49,17 @@ Public Class frmGPSTest
         abort_flg = False
 
         dist_decision = txtDistUnit.Text
-        branch = 0
-        ' Bit 0 of branch enables the touch-sensor abort.
+        abort_check = 0
+        ' Bit 0 of abort_check enables the touch-sensor abort.
         If chkTouchAbort.Checked = True Then
-            branch = branch + 1   ' bit0 on
+            abort_check = abort_check + 1   ' bit0 on
         End If
 
         NMEA_this = ""
 
         dist_start_end = txtDistUnit.Text
-        ' ComboBox1 (1 to 5) is passed to the move calls as stop_flg.
-        stop_flg = ComboBox1.Text
+        ' ComboBox1 (1 to 5) is passed to the move calls as power_code.
+        power_code = ComboBox1.Text
 
 
         Dim filename2 As String
@@ -101,7 +99,7 @@ Public Class frmGPSTest
         txtNavilog.AppendText("次の目的地は・・・" & NMEA_this & vbCrLf)
 
         'First position をセット
-        GPS.get_latitude_longitude_NMEA(NMEA_this, position(2))
+        RoboIO_GPS.get_latitude_longitude_NMEA(NMEA_this, position(2))
 
         ' タッチスタートであればタッチウェイト
         If chkTouchStart.Checked = True Then
@@ -157,7 +155,7 @@ Public Class frmGPSTest
                 If ret_code = 1 Then
                     txtNavilog.AppendText("次の目的地は・・・" & NMEA_this & vbCrLf)
                     ' Next Position をセット
-                    GPS.get_latitude_longitude_NMEA(NMEA_this, position(2))
+                    RoboIO_GPS.get_latitude_longitude_NMEA(NMEA_this, position(2))
                     ' サイズ（＝距離）と方向を計算
                     get_diffrence(position, dist_goal, Deg_course, 1)
                     txtNavilog.Text = txtNavilog.Text & _
@@ -176,7 +174,7 @@ Public Class frmGPSTest
                 moving_flg = False
 
                 ' 前方１マス直進
-                Call RoboIO_Move.go_foward(dist_start_end, stop_flg, branch)
+                Call RoboIO_Move.go_foward(dist_start_end, power_code, abort_check)
                 frmJoint.dist_count2 = 0
                 Call wait_running()
 
@@ -186,7 +184,7 @@ Public Class frmGPSTest
                     ' Status 8 runs avoid2 and sets moving_flg again, so the next pass repeats the
                     ' first straight leg instead of turning.
                     If frmJoint.flg_running = 8 Then
-                        Call RoboIO_Move.avoid2(dir_new, dir_last, total_avoid_dist, avoid_flg)
+                        Call RoboIO_Move.avoid2(dir_new, dir_last, avoid_angle, avoid_flg)
                         moving_flg = True
                     End If
 
@@ -229,7 +227,7 @@ Public Class frmGPSTest
                     txtNavilog.Text = txtNavilog.Text & _
                         "旋回中（角度：" & Format(angle_diff / PI * 180.0, "0") & "°）" & vbCrLf
 
-                    Call RoboIO_Move.turn0(angle_diff, stop_flg, branch, dist_count_target, False)
+                    Call RoboIO_Move.turn0(angle_diff, power_code, abort_check, dist_count_target, False)
                     frmJoint.dist_count2 = 0
                     Call wait_running()
 
@@ -246,16 +244,16 @@ Public Class frmGPSTest
                         ' A stopped turn keeps only the share already covered. Turning 0.5 rad
                         ' with dist_count_target 600 and dist_count1 300 gives 0.25 rad, which
                         ' replaces the full angle_diff added above.
-                        captured_dist1 = frmJoint.dist_count1 / dist_count_target * angle_diff
-                        move_angle = move_angle - angle_diff + captured_dist1
+                        captured_angle = frmJoint.dist_count1 / dist_count_target * angle_diff
+                        move_angle = move_angle - angle_diff + captured_angle
 
                         If frmJoint.flg_running = 8 Then
-                            Call RoboIO_Move.avoid2(dir_new, dir_last, total_avoid_dist, avoid_flg)
+                            Call RoboIO_Move.avoid2(dir_new, dir_last, avoid_angle, avoid_flg)
                         End If
 
-                        ' total_avoid_dist keeps the value from the latest avoid2 call, or 0
+                        ' avoid_angle keeps the value from the latest avoid2 call, or 0
                         ' before any, and it is added to the heading on every stop.
-                        move_angle = move_angle + total_avoid_dist
+                        move_angle = move_angle + avoid_angle
                     End If
 
 
@@ -285,7 +283,7 @@ Public Class frmGPSTest
                 If avoid_flg = 0 Then
                     txtNavilog.Text = txtNavilog.Text & _
                         "直進中（距離：" & Format(dist_request, "0.0") & "ｍ）" & vbCrLf
-                    Call RoboIO_Move.go_foward(dist_request, stop_flg, branch)
+                    Call RoboIO_Move.go_foward(dist_request, power_code, abort_check)
                     frmJoint.dist_count2 = 0
                     Call wait_running()
 
@@ -294,10 +292,10 @@ Public Class frmGPSTest
                     "障害物　検出停止ステータス：" & Str(frmJoint.flg_running) & vbCrLf
 
                         If frmJoint.flg_running = 8 Then
-                            Call RoboIO_Move.avoid2(dir_new, dir_last, total_avoid_dist, avoid_flg)
+                            Call RoboIO_Move.avoid2(dir_new, dir_last, avoid_angle, avoid_flg)
                         End If
 
-                        move_angle = move_angle + total_avoid_dist
+                        move_angle = move_angle + avoid_angle
                     End If
                 End If
             End If
@@ -431,16 +429,16 @@ Public Class frmGPSTest
     Private Sub bakGPS_read_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles bakGPS_read.DoWork
 
         Dim NMEA_data_cache As String    ' GPSから直接読み込んだＮＭＥＡデータ
-        Dim gpstext_work As String
+        Dim MG2_line As String
 
         Dim FileName As String
 
 
         Dim str_temp() As String
         ReDim str_temp(3)
-        Dim comp_temper() As Double
-        ReDim comp_temper(3)
-        Dim GPRMC As String
+        Dim comp_angle() As Double
+        ReDim comp_angle(3)
+        Dim MG1_line As String
         Dim i As Integer
         Dim comp_data2 As String
         Dim barray(256) As Byte
@@ -555,9 +553,9 @@ Public Class frmGPSTest
                 frmMain.SerialPort3.WriteLine("29")
                 comp_data2 = frmMain.SerialPort3.ReadLine()
 
-                GPRMC = "$MG1," & comp_data2
-                PrintLine(2, GPRMC)
-                gpstext_work = "$MG2"
+                MG1_line = "$MG1," & comp_data2
+                PrintLine(2, MG1_line)
+                MG2_line = "$MG2"
 
                 For i = 0 To 2
                     ' The reply is read as three 4-hex-digit fields in tenths, so "0384" gives
@@ -565,14 +563,14 @@ Public Class frmGPSTest
                     ' subtracts 65536.
                     str_temp(i) = Mid(comp_data2, i * 4 + 1, 4)
                     If Mid(str_temp(i), 1, 1) = "F" Then
-                        comp_temper(i) = (-65536.0 + Convert.ToInt32(str_temp(i), 16)) / 10.0
+                        comp_angle(i) = (-65536.0 + Convert.ToInt32(str_temp(i), 16)) / 10.0
                     Else
-                        comp_temper(i) = Val("&h" & str_temp(i)) / 10.0
+                        comp_angle(i) = Val("&h" & str_temp(i)) / 10.0
                     End If
-                    gpstext_work = gpstext_work & "," & Str(comp_temper(i))
+                    MG2_line = MG2_line & "," & Str(comp_angle(i))
                 Next
 
-                PrintLine(2, gpstext_work)
+                PrintLine(2, MG2_line)
             End If
         Loop
 
@@ -595,8 +593,6 @@ Public Class frmGPSTest
         Dim position(2) As RoboIO_GPS.position
         Dim Result As MsgBoxResult
         Dim ret_code As Integer
-        Dim GPS As New RoboIO_GPS
-        Dim MoveObj As New RoboIO_Move
         position(2) = New RoboIO_GPS.position
         Dim dist_goal As Double     ' in meter
         Dim Deg_course As Double    ' in rad
@@ -620,10 +616,10 @@ Public Class frmGPSTest
         txtNavilog.AppendText("オフセット基準点・・・" & NMEA_this & vbCrLf)
         FileClose(11)
 
-        GPS.get_latitude_longitude_NMEA(NMEA_this, position(0))
+        RoboIO_GPS.get_latitude_longitude_NMEA(NMEA_this, position(0))
 
         NMEA_this = txtN_deg.Text
-        GPS.get_latitude_longitude_NMEA(NMEA_this, position(2))
+        RoboIO_GPS.get_latitude_longitude_NMEA(NMEA_this, position(2))
 
         dist_goal = 0.0
         Deg_course = 0.0

@@ -50,7 +50,7 @@ Partial Public Class frmJoint
         frmMain.Visible = True
     End Sub
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmJoint_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         back_plm = 300
         txtSteeringNewtral.Text = Format(joint_data_org(0), "")
         steering_newtral = Val(txtSteeringNewtral.Text)

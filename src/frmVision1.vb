@@ -26,7 +26,7 @@ Public Class frmVision1
             .NotifyFilter = IO.NotifyFilters.LastWrite
         End With
 
-        ' Setting Checked here raises chkSwapImage_CheckStateChanged, which swaps the four image
+        ' Setting Checked here raises chkSwapImage_CheckedChanged, which swaps the four image
         ' names, so those names must already be assigned above.
         If Values.v_swap_image = 1 Then Me.chkSwapImage.Checked = True
         txtColor_th.Text = Format(Values.v_color_th, "")
@@ -447,7 +447,7 @@ Public Class frmVision1
     ''' Names are swapped on every state change, so checking and then unchecking restores the
     ''' original names.
     ''' </summary>
-    Private Sub chkSwapImage_CheckStateChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkSwapImage.CheckedChanged
+    Private Sub chkSwapImage_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkSwapImage.CheckedChanged
         Dim fname_buf As String
         fname_buf = img_fname_left
         img_fname_left = img_fname_right
@@ -592,15 +592,15 @@ Public Class frmVision1
     '******************************************************
 
     Private Sub btnRun_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRun.Click
-        Dim min_dist As Double
+        Dim obj_dist As Double
         Dim min_x As Double
         Dim min_y As Double
         Dim turning As Double
         Dim forward As Double
         Dim ret(1) As Double
         Dim ret_turn0 As Integer
-        Dim kindo As Integer
-        Dim running_speed As Integer
+        Dim power_code As Integer
+        Dim touch_abort As Integer
         Dim turn_r As Double
         Dim strbuf As String
         Dim line() As String
@@ -620,8 +620,8 @@ Public Class frmVision1
             MsgBox("先に「接続」して下さい")
             Exit Sub
         End If
-        min_dist = 0.0
-        Dim tmp_dist As Double = 999999
+        obj_dist = 0.0
+        Dim min_dist As Double = 999999
         Me.txtMessages.Clear()
         FileOpen(1, report_fname, OpenMode.Input)
         While Not EOF(1)
@@ -633,12 +633,12 @@ Public Class frmVision1
                 objx = Val(line(1))
                 objy = Val(line(2))
                 objz = Val(line(3))
-                min_dist = Math.Pow(((objx ^ 2) + (objy ^ 2)), 0.5)
+                obj_dist = Math.Pow(((objx ^ 2) + (objy ^ 2)), 0.5)
                 ' Keeps the object nearest by sqrt(x² + y²). Only lines that set a new nearest are
                 ' echoed, so the last one shown is the target. With no position lines, min_x and
                 ' min_y stay 0.
-                If min_dist < tmp_dist Then
-                    tmp_dist = min_dist
+                If obj_dist < min_dist Then
+                    min_dist = obj_dist
                     ' Coordinates are scaled by 1/1000 before go_coo1.
                     min_x = objx / 1000
                     min_y = objy / 1000
@@ -652,12 +652,12 @@ Public Class frmVision1
         '当分はX方向には直進、Y方向には信地旋回を想定
         turn_r = turn_diameter_L2 / 2
         go_coo1(min_x, min_y, turn_r, turning, ret, forward)
-        running_speed = 1
-        kindo = 3
+        touch_abort = 1
+        power_code = 3
         Application.DoEvents()
         ' Turns only beyond PI/80 (about 0.039); smaller headings are driven straight.
         If Abs(turning) > PI / 80 Then
-            turn0(turning, kindo, running_speed, ret_turn0, True)
+            turn0(turning, power_code, touch_abort, ret_turn0, True)
             frmGPSTest.wait_running()
         End If
         ' This check runs even when no turn was made. A nonzero flg_running ends the run.
@@ -671,7 +671,7 @@ Public Class frmVision1
         If forward > 3 Then forward = 3
         If (forward >= 2.0) And (forward < 3) Then forward = forward - 1
         If forward <> 0 Then
-            go_foward(forward, kindo, running_speed)
+            go_foward(forward, power_code, touch_abort)
             frmGPSTest.wait_running()
         End If
         If frmJoint.flg_running <> 0 Then
