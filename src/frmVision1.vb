@@ -478,7 +478,7 @@ Public Class frmVision1
             ' Values.ROI_X itself is the loop variable, so after the scan it sits 8 below the last
             ' value tried, not at the clicked position. ROI_Y does not change, so the scan runs
             ' along one horizontal row.
-            For Values.ROI_X = Values.IMG_SIZE_H - 16 To 48 Step -8
+            For Values.ROI_X = Values.IMG_SIZE_H - Values.ROI_width To 48 Step -8
                 Values.ROI_Y_R = Values.ROI_Y + Val(txtDirectionOffset_Y.Text)
                 ChangeROI_L(0)
                 matchloop = 0
